@@ -44,7 +44,7 @@ Public Class CTLClass1
             Me.myCell = Microsoft.VisualBasic.Format(Integer.Parse(Value.Substring(0, Microsoft.VisualBasic.Len(Value) - 1)), "0000") & "x"
         End Set
     End Property
-    Property CID(ByVal s As Integer, ByVal SectPos As Integer) As String
+    Property CID(Optional ByVal s As Integer = 0, Optional ByVal SectPos As Integer = 5) As String
         Get
             Return Me.myCID.ToString
         End Get

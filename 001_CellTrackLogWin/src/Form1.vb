@@ -310,6 +310,7 @@ Public Class Form1
                             ' A "0" is put between the two parts, e.g. "262" & "0" & "2" gives
                             ' 26202.
                             AktCell(i).Carrier = Integer.Parse(strs(5) & "0" & strs(6))
+                            If AktCell(i).Carrier > 10 Then Netz = AktCell(i).Carrier
                             AktCell(i).CID(, SegPos) = strs(2)
                             AktCell(i).CoordE = Convert.ToSingle(strs(9), New CultureInfo("en-US"))
                             AktCell(i).CoordN = Convert.ToSingle(strs(10), New CultureInfo("en-US"))
