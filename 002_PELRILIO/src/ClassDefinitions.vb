@@ -502,7 +502,8 @@ Public Class CLFClassVal
     Public Shared Function FindXCIDname(ByVal Cell As String, ByRef C() As CLFClassVal, ByVal l As Integer, ByVal u As Integer) As String
         Dim PP As Integer = (l + u) \ 2
         If Not (C(PP) Is Nothing) AndAlso Cell = C(PP).XCID Then Return C(PP).Name
-        ' Both halves keep PP as a bound, so the recursion stops once u - l is 1 or less.
+        ' Both halves keep PP as a bound, so the recursion stops once u - l is 1 or less; then
+        ' PP is l, and u is the one entry left to compare.
         If PP > l And PP < u Then
             If C(PP) Is Nothing OrElse Cell > C(PP).XCID Then
                 Return FindXCIDname(Cell, C, PP, u)
@@ -510,7 +511,7 @@ Public Class CLFClassVal
                 Return FindXCIDname(Cell, C, l, PP)
             End If
         Else
-            If Not (C(PP) Is Nothing) AndAlso Cell = C(PP).XCID Then Return C(PP).Name
+            If u > l AndAlso Not (C(u) Is Nothing) AndAlso Cell = C(u).XCID Then Return C(u).Name
             Return ""
         End If
     End Function

@@ -1,4 +1,120 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' First index of a filled entry of the sorted KnownCells; empty slots sort before the filled
+    ''' ones. With no cell loaded it lies past the array, so the scans from KCl to KCu read nothing.
+    ''' </summary>
+    Public Function GetLower(ByVal Cells() As CLFClassVal) As Integer
+        Dim i As Integer = LBound(Cells)
+        Do While i <= UBound(Cells) AndAlso Cells(i) Is Nothing
+            i += 1
+        Loop
+        Return i
+    End Function
+
+    ''' <summary>
+    ''' Last index of a filled entry of the sorted KnownCells, -1 when none is filled.
+    ''' </summary>
+    Public Function GetUpper(ByVal Cells() As CLFClassVal) As Integer
+        Dim i As Integer = UBound(Cells)
+        Do While i >= LBound(Cells) AndAlso Cells(i) Is Nothing
+            i -= 1
+        Loop
+        Return i
+    End Function
+
+    ''' <summary>
+    ''' Fills the nine port lists with the system's ports; a list keeps its chosen port while the
+    ''' system still reports it.
+    ''' </summary>
+    Public Sub ReScanComPorts()
+        For Each cmb As ComboBox In New ComboBox() {cmbGPSComP, cmbCom1, cmbCom2, cmbCom3, cmbCom4, cmbCom5, cmbCom6, cmbCom7, cmbCom8}
+            ReScanComPort(cmb)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The same as ReScanComPorts for the lists whose port is not connected.
+    ''' </summary>
+    Public Sub ReScanComPortsActive()
+        If Not serialPortGPS.IsOpen Then ReScanComPort(cmbGPSComP)
+        If Not serialPortCom1.IsOpen Then ReScanComPort(cmbCom1)
+        If Not serialPortCom2.IsOpen Then ReScanComPort(cmbCom2)
+        If Not serialPortCom3.IsOpen Then ReScanComPort(cmbCom3)
+        If Not serialPortCom4.IsOpen Then ReScanComPort(cmbCom4)
+        If Not serialPortCom5.IsOpen Then ReScanComPort(cmbCom5)
+        If Not serialPortCom6.IsOpen Then ReScanComPort(cmbCom6)
+        If Not serialPortCom7.IsOpen Then ReScanComPort(cmbCom7)
+        If Not serialPortCom8.IsOpen Then ReScanComPort(cmbCom8)
+    End Sub
+
+    Private Sub ReScanComPort(ByVal cmb As ComboBox)
+        Dim chosen As String = cmb.Text
+        cmb.Items.Clear()
+        cmb.Items.AddRange(IO.Ports.SerialPort.GetPortNames())
+        cmb.SelectedIndex = cmb.Items.IndexOf(chosen)
+    End Sub
+
+    Private Sub ReScanMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReScanMenuItem1.Click
+        ReScanComPorts()
+    End Sub
+
+    ''' <summary>
+    ''' Checks the Port Speed GPS item whose Tag is the stored speed and unchecks the others.
+    ''' </summary>
+    Public Sub PortSpeedMenuSet()
+        For Each item As ToolStripMenuItem In PortSpeedGPSMenu1.DropDownItems
+            item.Checked = (item.Tag.ToString = My.Settings.PortSpeedGPS.ToString)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Plays the phone's NewCell sound that SettingsLoad found, else beeps.
+    ''' </summary>
+    Public Sub SoundNewCell(ByVal i As Integer)
+        If SoundFileNewCell(i) <> "" Then
+            My.Computer.Audio.Play(SoundFileNewCell(i))
+        Else
+            Beep()
+        End If
+    End Sub
+
+    Public Sub SoundCellChange(ByVal i As Integer)
+        If SoundFileCellChange(i) <> "" Then
+            My.Computer.Audio.Play(SoundFileCellChange(i))
+        Else
+            Beep()
+        End If
+    End Sub
+
+    Public Sub GarbageCleanUp()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps a cell located by cell broadcast: the entry with the same carrier, CID and LAC is
+    ''' updated, else the first empty slot is taken.
+    ''' </summary>
+    Public Sub AddtoCBCells(ByVal cell As CLFClassVal)
+        Dim free As Integer = -1
+        For i As Integer = LBound(CBCells) To UBound(CBCells)
+            If CBCells(i) Is Nothing Then
+                If free < 0 Then free = i
+            ElseIf CBCells(i).Carrier = cell.Carrier And CBCells(i).CID = cell.CID And CBCells(i).LAC = cell.LAC Then
+                CBCells(i) = cell
+                Exit Sub
+            End If
+        Next
+        If free >= 0 Then CBCells(free) = cell
+    End Sub
+
+    Private Sub SendATMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendATMenuItem1.Click
+        FrmSendAT.Show()
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
+        FrmXAboutBox.ShowDialog()
+    End Sub
 End Class

@@ -117,11 +117,12 @@ Partial Public Class Form1
         End If
 
         ' Ctrl+R and Ctrl+P do not set Handled, so the focused control still receives these keys.
-        If e.KeyValue = Keys.R And e.Control Then
+        ' KeyCode, not KeyValue, for keys read with a modifier: Mono's KeyValue keeps the modifier bits.
+        If e.KeyCode = Keys.R And e.Control Then
             ReScanComPorts()
         End If
 
-        If e.KeyValue = Keys.P And e.Control Then
+        If e.KeyCode = Keys.P And e.Control Then
             ReScanComPortsActive()
         End If
 
@@ -186,11 +187,11 @@ Partial Public Class Form1
             TableSize()
         End If
         ' Shift with plus or minus changes HeightOffset in steps of 5.
-        If e.KeyValue = Keys.Oemplus And e.Shift Then
+        If e.KeyCode = Keys.Oemplus And e.Shift Then
             My.Settings.HeightOffset = My.Settings.HeightOffset + 5
             TableSize()
         End If
-        If e.KeyValue = Keys.OemMinus And e.Shift Then
+        If e.KeyCode = Keys.OemMinus And e.Shift Then
             My.Settings.HeightOffset = My.Settings.HeightOffset - 5
             ' Lower bound is 0. For example, 3 minus 5 gives -2, which is stored as 0.
             If My.Settings.HeightOffset < 0 Then

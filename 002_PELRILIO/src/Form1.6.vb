@@ -264,9 +264,10 @@ Partial Public Class Form1
             Next
 
             For Each CTL In tlpLAC1.Controls
-                ' Starts at 90% of the height (20 px gives 18 px) and shrinks until the text plus
-                ' one dot fits with 1% to spare.
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                ' Starts at 90% of the height (20 px gives 18 px), at least 1 px since a hidden row
+                ' leaves the label 0 px high, and shrinks until the text plus one dot fits with 1%
+                ' to spare.
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     ' Math.Abs keeps the size positive when it drops below 1.
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
@@ -292,7 +293,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC2.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -314,7 +315,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC3.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -336,7 +337,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC4.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -358,7 +359,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC5.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -380,7 +381,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC6.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -402,7 +403,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC7.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -424,7 +425,7 @@ Partial Public Class Form1
                 Loop
             Next
             For Each CTL In tlpLAC8.Controls
-                CTL.Font = New Font(CTL.Font.Name, CTL.Height * 0.9, CTL.Font.Style, GraphicsUnit.Pixel)
+                CTL.Font = New Font(CTL.Font.Name, Math.Max(CTL.Height * 0.9, 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While CTL.Width < StringWidth(CTL.Text & ".", CTL.Font) * 1.01 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, Math.Abs(CTL.Font.Size - 1), CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop

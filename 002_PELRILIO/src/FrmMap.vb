@@ -7,17 +7,17 @@ Imports System.Collections.ObjectModel
 Imports System.IO.Ports
 
 Public Class FrmMap
-    Dim Pic(,) As Bitmap
+    Dim Pic(7, 7) As Bitmap
     Dim Zoom As Integer
-    Dim Tile(,) As Point
-    Dim TileMax As Point
-    Dim ImageDir As String
+    Dim Tile(7, 7) As Point
+    Dim TileMax As New Point(7, 7)
+    Dim ImageDir As String = My.Application.Info.DirectoryPath & "\Images\"
     Dim MapTypeStr As String
-    Dim MapColl As Collection
-    Dim CellIDColl As Collection
-    Dim CellColorsB() As Color
-    Dim CellColors() As Color
-    Dim CellsDone() As GSMMeasClass
+    Dim MapColl As New Collection
+    Dim CellIDColl As New Collection
+    Dim CellColorsB(12) As Color
+    Dim CellColors(12) As Color
+    Dim CellsDone(12) As GSMMeasClass
     Dim CenterPos As PointF
     Dim DragDropID As Integer
     Dim DragDropActive As Boolean
