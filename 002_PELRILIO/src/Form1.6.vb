@@ -65,6 +65,26 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Switches the three GPS values between speed, heading and altitude (view 1) and GPS time,
+    ''' satellites and DOP (view 2); tmrUpdate draws them.
+    ''' </summary>
+    Private Sub lblGPSAlt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblGPSAlt.Click, lblGPSSpd.Click, lblGPShead.Click
+        If My.Settings.GPSView1 = 1 Then
+            My.Settings.GPSView1 = 2
+        Else
+            My.Settings.GPSView1 = 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The speed comes from the item's Tag and is used at the next Connect.
+    ''' </summary>
+    Private Sub PortSpeedGPS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PortSpeedGPS1200.Click, PortSpeedGPS2400.Click, PortSpeedGPS4800.Click, PortSpeedGPS9600.Click, PortSpeedGPS38400.Click, PortSpeedGPS115200.Click
+        My.Settings.PortSpeedGPS = CInt(CType(sender, ToolStripMenuItem).Tag)
+        PortSpeedMenuSet()
+    End Sub
+
+    ''' <summary>
     ''' SerialPort raises this on a worker thread, not the UI thread.
     ''' </summary>
     Private Sub GPSDataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortGPS.DataReceived
@@ -92,7 +112,14 @@ Partial Public Class Form1
 #End Region
 
     Private Sub tmrUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrUpdate.Tick
-
+        ' Mono never raises DataReceived, so there the waiting input goes to the same handlers here.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            If serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
+            If serialPortCom1.IsOpen AndAlso serialPortCom1.BytesToRead > 0 Then Com1DataReceived(serialPortCom1, Nothing)
+            If serialPortCom2.IsOpen AndAlso serialPortCom2.BytesToRead > 0 Then Com2DataReceived(serialPortCom2, Nothing)
+            If serialPortCom3.IsOpen AndAlso serialPortCom3.BytesToRead > 0 Then Com3DataReceived(serialPortCom3, Nothing)
+            If serialPortCom4.IsOpen AndAlso serialPortCom4.BytesToRead > 0 Then Com4DataReceived(serialPortCom4, Nothing)
+        End If
 
         Dim I As Integer
 

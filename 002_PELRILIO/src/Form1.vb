@@ -106,4 +106,26 @@ Partial Public Class Form1
     ''' </summary>
     Public LastGC As Date
 
+    Private Sub SetTimeGPSMenu1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetTimeGPSMenu1.Click
+        My.Settings.SetTimeFromGPS = SetTimeGPSMenu1.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Once a minute, with the option on and a GPS fix, the PC clock is set from the GPS time
+    ''' (UTC) in local time.
+    ''' </summary>
+    Private Sub tmrMinute_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrMinute.Tick
+        If My.Settings.SetTimeFromGPS And GPSInfo.Fix > 1 Then
+            Try
+                Dim GPSTime As Date = Date.SpecifyKind(GPSInfo.TimeGPS, DateTimeKind.Utc).ToLocalTime
+                Today = GPSTime.Date
+                TimeOfDay = GPSTime
+                LastGPSTimeSync = Now
+            Catch ex As Exception
+                StatusLabel2.Text = "SetTime:" & ex.Message
+                StatusLabel2.BackColor = Color.Red
+            End Try
+        End If
+    End Sub
+
 End Class

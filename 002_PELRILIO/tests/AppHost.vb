@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Diagnostics
 
 ' Starts the program's own main form (My.Forms.Form1, the instance the other windows read) in a
 ' working folder of its own, as a fresh process would, and drives it through its menus and keys.
@@ -39,7 +40,12 @@ Friend Module AppHost
     End Sub
 
     Public Sub Key(ByVal f As Form, ByVal k As Keys)
-        f.GetType().GetMethod(f.GetType().Name & "_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f, New KeyEventArgs(k)})
+        Handle(f, f.GetType().Name & "_KeyDown", New KeyEventArgs(k))
+    End Sub
+
+    ' Runs one of the form's own event handlers, as the event would.
+    Public Sub Handle(ByVal f As Form, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
     End Sub
 
     ' Runs an action on the first open window that matches, once it shows (for modal dialogs).
@@ -55,6 +61,45 @@ Friend Module AppHost
                                Next
                            End Sub
         t.Start()
+    End Sub
+
+    Private ReadOnly Devices As New List(Of Process)
+
+    ' Starts a device stand-in from stubs/ on a pty linked as `link` (the program's port name).
+    Public Function StartDevice(ByVal script As String, ByVal link As String, ByVal data As String) As String
+        Dim stubs As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(stubs, "stubs"))
+            stubs = Path.GetDirectoryName(stubs.TrimEnd("/"c))
+        Loop
+        Devices.Add(Process.Start(New ProcessStartInfo("python3", String.Join(" ", Path.Combine(stubs, "stubs", script), link, data)) With {.UseShellExecute = False}))
+        Dim until As Date = Now.AddSeconds(5)
+        Do Until File.Exists(link) OrElse Now > until
+            Threading.Thread.Sleep(50)
+        Loop
+        Return link
+    End Function
+
+    Public Sub StopDevices()
+        For Each p As Process In Devices
+            If Not p.HasExited Then p.Kill()
+        Next
+        Devices.Clear()
+    End Sub
+
+    ' Lets the program run (its timers and the serial hand-over) until the condition holds.
+    Public Function RunUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until condition() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return condition()
+    End Function
+
+    ' Picks a port in a list as the user does (the stand-in's link is added as the system would list it).
+    Public Sub Choose(ByVal list As ComboBox, ByVal port As String)
+        If Not list.Items.Contains(port) Then list.Items.Add(port)
+        list.SelectedItem = port
     End Sub
 
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
