@@ -3,7 +3,8 @@
 
 Writes $GPGGA, $GPRMC, $GPGSA and $GPGSV sentences with their checksums once a second, one
 track point a second, from a track file of lines `hhmmss lat lon speed_knots course fix sats alt`
-(fix 0: no fix; the track repeats). Usage: gps.py LINK TRACK
+(fix 0: no fix; a line `silent`: the receiver sends nothing that second; the track repeats).
+Usage: gps.py LINK TRACK
 """
 import os
 import sys
@@ -48,8 +49,10 @@ def main(link, track):
     os.set_blocking(controller, False)
     n = 0
     while True:
+        point = points[n % len(points)]
         try:
-            os.write(controller, sentences(points[n % len(points)]).encode())
+            if point != 'silent':
+                os.write(controller, sentences(point).encode())
         except BlockingIOError:
             pass  # nobody reads the port: the receiver's output is lost, as on a real line
         n += 1

@@ -112,18 +112,18 @@ Partial Public Class Form1
 #End Region
 
     Private Sub tmrUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrUpdate.Tick
-        ' Mono never raises DataReceived, so there the waiting input goes to the same handlers here.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            If serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
-            If serialPortCom1.IsOpen AndAlso serialPortCom1.BytesToRead > 0 Then Com1DataReceived(serialPortCom1, Nothing)
-            If serialPortCom2.IsOpen AndAlso serialPortCom2.BytesToRead > 0 Then Com2DataReceived(serialPortCom2, Nothing)
-            If serialPortCom3.IsOpen AndAlso serialPortCom3.BytesToRead > 0 Then Com3DataReceived(serialPortCom3, Nothing)
-            If serialPortCom4.IsOpen AndAlso serialPortCom4.BytesToRead > 0 Then Com4DataReceived(serialPortCom4, Nothing)
-        End If
 
         Dim I As Integer
 
         Try
+            ' Mono never raises DataReceived, so there the waiting input goes to the same handlers here.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                If serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
+                If serialPortCom1.IsOpen AndAlso serialPortCom1.BytesToRead > 0 Then Com1DataReceived(serialPortCom1, Nothing)
+                If serialPortCom2.IsOpen AndAlso serialPortCom2.BytesToRead > 0 Then Com2DataReceived(serialPortCom2, Nothing)
+                If serialPortCom3.IsOpen AndAlso serialPortCom3.BytesToRead > 0 Then Com3DataReceived(serialPortCom3, Nothing)
+                If serialPortCom4.IsOpen AndAlso serialPortCom4.BytesToRead > 0 Then Com4DataReceived(serialPortCom4, Nothing)
+            End If
 
             ' Position and fix are zeroed when GPSInfo.TimeStamp is over 10 s old, which turns the
             ' display red through the Fix checks below.

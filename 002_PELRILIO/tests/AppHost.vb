@@ -79,6 +79,13 @@ Friend Module AppHost
         Return link
     End Function
 
+    ' A paused stand-in keeps its line but answers nothing, as a phone that went silent.
+    Public Sub PauseDevices(ByVal paused As Boolean)
+        For Each p As Process In Devices
+            Process.Start("kill", If(paused, "-STOP ", "-CONT ") & p.Id).WaitForExit()
+        Next
+    End Sub
+
     Public Sub StopDevices()
         For Each p As Process In Devices
             If Not p.HasExited Then p.Kill()

@@ -15,6 +15,7 @@ Public Class DeviceTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Quit()
         StopDevices()
+        Settings.AutoConnect = False
     End Sub
 
     Private Function Track(ByVal ParamArray points() As String) As String
@@ -40,6 +41,30 @@ Public Class DeviceTests
         Assert.Equal("DOP " & CSng(1.2).ToString("0.00"), F.lblGPShead.Text)
         F.btnGPSConnect.PerformClick()
         Assert.Equal("Connect", F.btnGPSConnect.Text)
+    End Sub
+
+    <Fact>
+    Public Sub GpsPortSpeedClockAndWatchdog()
+        F.PortSpeedGPS9600.PerformClick()
+        Assert.Equal(9600, Settings.PortSpeedGPS)
+        Assert.Equal({False, False, False, True, False, False}, F.PortSpeedGPSMenu1.DropDownItems.Cast(Of ToolStripMenuItem)().Select(Function(i) i.Checked).ToArray())
+        ConnectGps(Track({"120000 50.1000 8.5000 0 0 1 7 112.0"}.Concat(Enumerable.Repeat("silent", 8)).ToArray()))
+        Dim port = CType(GetType(Form1).GetProperty("serialPortGPS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F), IO.Ports.SerialPort)
+        Assert.Equal(9600, port.BaudRate)
+        Settings.PortSpeedGPS = 4800
+        ' Set Time from GPS: with a fix the minute timer sets the clock; Mono refuses, the status says so.
+        F.SetTimeGPSMenu1.PerformClick()
+        Assert.True(Settings.SetTimeFromGPS)
+        Assert.True(RunUntil(Function() Form1.GPSInfo.Fix > 1))
+        Handle(F, "tmrMinute_Tick")
+        Assert.StartsWith("SetTime:", F.StatusLabel2.Text)
+        Assert.Equal(2008, Form1.LastGPSTimeSync.Year)
+        F.SetTimeGPSMenu1.PerformClick()
+        Assert.False(Settings.SetTimeFromGPS)
+        ' The receiver goes silent: the port is closed and opened again.
+        F.ComDefaultTimeout = 4
+        Assert.True(RunUntil(Function() Not port.IsOpen))
+        Assert.True(RunUntil(Function() port.IsOpen AndAlso F.btnGPSConnect.Text = "Disconnect", 30))
     End Sub
 
     <Fact>
@@ -79,5 +104,53 @@ Public Class DeviceTests
         Assert.True(RunUntil(Function() F.lblCellInfo1.Text.StartsWith("?: Elsewhere")), F.lblCellInfo1.Text)
         Assert.Equal(Color.Orange, F.lblCellInfo1.BackColor)
         Assert.Contains(vbNewLine & "12346:1234", F.lblCellInfo1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PhoneTwoAutoconnectsCopiesSendsFreezesAndReconnects()
+        ' A port the system lists: root links the stand-in as /dev/ttyUSB91.
+        Dim port As String = StartDevice("phone.py", "/dev/ttyUSB91", Scenario(
+            "vendor Sony Ericsson", "model GS64", "version R1", "battery 60", "operator 26203", "cell 0 D204 0042 25 1"))
+        Quit()
+        Settings.Com2Port = port
+        Settings.AutoConnect = True
+        F = Start(Work, Work & "/")
+        Assert.Equal(port, F.cmbCom2.Text)
+        Assert.True(RunUntil(Function() F.lblLAC2.Text = "01234"), F.box2.Text & F.StatusLabel2.Text)
+        Assert.Equal("00066", F.lblCID1_2.Text & F.lblCID2_2.Text & F.lblCID3_2.Text & F.lblCID4_2.Text & F.lblCID5_2.Text)
+        Assert.Equal("Phone 2: Sony Ericsson-GS64-GS64 (Home Network) Batt: 60%", F.box2.Text)
+        ' A click on the cell text copies its CLF line.
+        Handle(F, "lblCellInfo2_Click")
+        Assert.Equal("26203;00066;01234;00000;", Clipboard.GetText().Substring(0, 24))
+        ' Send AT Commands: the phone answers, the answer is read.
+        Form1.Phone(2).Version = ""
+        F.SendATMenuItem1.PerformClick()
+        Dim send As FrmSendAT = PELRILIO.My.MyProject.Forms.FrmSendAT
+        send.cmbCommand.Text = "AT+CGMR"
+        send.btnATCom2.PerformClick()
+        Assert.True(RunUntil(Function() Form1.Phone(2).Version = "R1"))
+        ' Scroll Lock freezes the display (red frame) until pressed again.
+        Key(F, Keys.Scroll)
+        Assert.True(RunUntil(Function() F.box2.BackColor = Color.Red))
+        Key(F, Keys.Scroll)
+        Assert.False(Form1.StatusFreeze)
+        ' A silent phone is closed by the watchdog and connected again.
+        F.Com2Timeout = 2
+        PauseDevices(True)
+        Assert.True(RunUntil(Function() Not F.serialPortCom2.IsOpen))
+        Assert.Equal(Color.Blue, F.lblCellInfo2.BackColor)
+        PauseDevices(False)
+        Assert.True(RunUntil(Function() F.serialPortCom2.IsOpen AndAlso F.lblCellInfo2.BackColor <> Color.Blue, 40), F.StatusLabel2.Text)
+        Assert.True(Form1.Phone(2).Connected)
+        File.Delete(port)
+    End Sub
+
+    <Fact>
+    Public Sub FileConnectConnectsTheShownRows()
+        F.cmbGPSComP.SelectedIndex = -1
+        Choose(F.cmbCom3, StartDevice("phone.py", Path.Combine(Work, "phone3"), Scenario("vendor X", "model Y", "operator 26201", "cell 0 0001 0002 10 1")))
+        F.ConnectToolStripMenuItem1.PerformClick()
+        Assert.Equal("Disconnect", F.btnConnectCom3.Text)
+        Assert.True(RunUntil(Function() F.lblOper3.Text = "26201"))
     End Sub
 End Class
