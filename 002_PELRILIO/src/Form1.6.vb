@@ -278,8 +278,9 @@ Partial Public Class Form1
                 ' in it.
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
 
-                ' The font starts 1% over the height, e.g. 30 px high gives 30.3 px.
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                ' The font starts at 85% of the height, e.g. 40 px high gives 34 px: a taller line is
+                ' not drawn at all on Mono.
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
 
                 ' Shrinks 1 px at a time while the text is wider than 4/3 of MaxWidth, e.g.
                 ' MaxWidth 60 allows text up to 80 px. The 1.1 floor keeps the size positive, as
@@ -314,7 +315,7 @@ Partial Public Class Form1
                 ' Caps the start size at twice the width, e.g. 40 px high and 15 px wide starts
                 ' from 30 px. Tower 1 has no such cap.
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -336,7 +337,7 @@ Partial Public Class Form1
                 tempsize = CTL.Height
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -358,7 +359,7 @@ Partial Public Class Form1
                 tempsize = CTL.Height
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -380,7 +381,7 @@ Partial Public Class Form1
                 tempsize = CTL.Height
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -402,7 +403,7 @@ Partial Public Class Form1
                 tempsize = CTL.Height
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -424,7 +425,7 @@ Partial Public Class Form1
                 tempsize = CTL.Height
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
@@ -446,7 +447,7 @@ Partial Public Class Form1
                 tempsize = CTL.Height
                 If MaxWidth = 0 Then MaxWidth = CTL.Width
                 If tempsize > 2 * CTL.Width Then tempsize = 2 * CTL.Width
-                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 1.01, CTL.Font.Style, GraphicsUnit.Pixel)
+                If tempsize > 14 Then CTL.Font = New Font(CTL.Font.Name, tempsize * 0.85, CTL.Font.Style, GraphicsUnit.Pixel)
                 Do While MaxWidth < StringWidth(CTL.Text, CTL.Font) * 0.75 And CTL.Font.Size > 1.1
                     CTL.Font = New Font(CTL.Font.Name, CTL.Font.Size - 1, CTL.Font.Style, GraphicsUnit.Pixel)
                 Loop
