@@ -148,6 +148,8 @@ Public Class DeviceTests
     <Fact>
     Public Sub FileConnectConnectsTheShownRows()
         F.cmbGPSComP.SelectedIndex = -1
+        ' The window has run its timers once before the user gets to the menu.
+        Assert.True(RunUntil(Function() Form1.Phone(3).RegInt = -1))
         Choose(F.cmbCom3, StartDevice("phone.py", Path.Combine(Work, "phone3"), Scenario("vendor X", "model Y", "operator 26201", "cell 0 0001 0002 10 1")))
         F.ConnectToolStripMenuItem1.PerformClick()
         Assert.Equal("Disconnect", F.btnConnectCom3.Text)
