@@ -64,7 +64,7 @@ class Phone:
         for part in command[2:].split(';'):
             part = part.lstrip('+').strip()
             if part in simple:
-                lines.append(simple[part])
+                lines += [simple[part]] if simple[part] else []
             elif part.startswith('CPIN='):
                 if part[5:].strip('"') != self.info.get('pin'):
                     return lines, 'ERROR'

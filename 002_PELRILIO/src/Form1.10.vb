@@ -12,6 +12,8 @@ Partial Public Class Form1
     ''' every tick.
     ''' </summary>
     Private Sub tmrCom5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom5.Tick
+        ' On Mono (no DataReceived) this phone's replies are read before its next command goes out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom5.IsOpen Then Com5DataReceived(serialPortCom5, Nothing)
         Dim IntTmp As Integer, meas As GSMMeasClass
         Dim LogType As Integer
         Dim PhoneNr As Integer
@@ -375,6 +377,8 @@ Partial Public Class Form1
     ''' intervals are 351 and 1251 ms, and there is no DoEvents call.
     ''' </summary>
     Private Sub tmrCom6_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom6.Tick
+        ' On Mono (no DataReceived) this phone's replies are read before its next command goes out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom6.IsOpen Then Com6DataReceived(serialPortCom6, Nothing)
         Dim IntTmp As Integer, meas As GSMMeasClass
         Dim LogType As Integer
         Dim PhoneNr As Integer
@@ -678,6 +682,632 @@ Partial Public Class Form1
         For IntTmp = Com6History.Count - 1 To 1 Step -1
             meas = Com6History(IntTmp)
             Me.lblCellInfo6.Text = Me.lblCellInfo6.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
+
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Poll tick for phone 7, as tmrCom6_Tick for phone 6.
+    ''' </summary>
+    Private Sub tmrCom7_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom7.Tick
+        ' On Mono (no DataReceived) this phone's replies are read before its next command goes out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom7.IsOpen Then Com7DataReceived(serialPortCom7, Nothing)
+        Dim IntTmp As Integer, meas As GSMMeasClass
+        Dim LogType As Integer
+        Dim PhoneNr As Integer
+
+        PhoneNr = 7
+
+        If Phone(PhoneNr) Is Nothing Then Exit Sub
+
+        If (StatusFreeze) Then
+            box7.BackColor = Color.Red
+            Exit Sub
+        End If
+        ' Watchdog: closes the port after Com7Timeout seconds without good data. The reset of
+        ' LastGoodData keeps it from firing again at once.
+        If ((Phone(PhoneNr).Connected And Now.Subtract(Phone(PhoneNr).LastGoodData).TotalSeconds > Com7Timeout) And serialPortCom7.IsOpen) Then
+            Phone(PhoneNr).LastGoodData = Now
+            Me.lblCellInfo7.BackColor = Color.Blue
+            Me.lblCellInfo7.Refresh()
+            Me.tmrCom7.Interval = 5000
+            Console.Beep(1000, 100)
+            Console.Beep(250, 400)
+            serialPortCom7.Close()
+            Exit Sub
+        End If
+        If (serialPortCom7.IsOpen) Then
+            Me.btnConnectCom7.BackColor = Color.FromArgb(63, 255, 63)
+            If (Com7ToSend.Count > 0) Then
+                Me.tmrCom7.Interval = 351
+                Dim CmdToSend As String
+                ' Item 1 is the oldest entry. Entries not starting with "AT" are dropped unsent.
+                CmdToSend = Com7ToSend(1).ToString
+                If (CmdToSend.StartsWith("AT")) Then
+                    serialPortCom7.Write(CmdToSend & "" & Chr(13) & Chr(10))
+                    Com7Last = CmdToSend
+                End If
+                Com7ToSend.Remove(1)
+            Else
+                Me.tmrCom7.Interval = 1251
+                If (Now.Second < 2) Then
+                    Com7ToSend.Add("AT+CBC")
+                End If
+                ' Seconds 0, 1, 20, 21, 40 and 41. Only the first CSCB argument differs between
+                ' the branches.
+                If (Now.Second Mod 20 < 2) Then
+                    If My.Settings.LogCellBroadcast Then
+                        Com7ToSend.Add("AT+CNMI=1,0,2,0,1")
+                        Com7ToSend.Add("AT+CSCB=1,""" & "" & """,""" & "" & """")
+                    Else
+                        Com7ToSend.Add("AT+CNMI=1,0,2,0,1")
+                        Com7ToSend.Add("AT+CSCB=0,""" & "" & """,""" & "" & """")
+                    End If
+                End If
+                If (Phone(PhoneNr).Model.Contains("GS64") Or Phone(PhoneNr).ModelC.Contains("GS64")) Then
+                    Com7ToSend.Add("AT*E2EMM=1")
+                    Me.tmrCom7.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("TC35")) Then
+                    Com7ToSend.Add("AT^SMONC")
+                    Me.tmrCom7.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("MC35i")) Then
+                    Com7ToSend.Add("AT^SMONC")
+                    Me.tmrCom7.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("MC75")) Then
+                    Com7ToSend.Add("AT^SMONC")
+                    Me.tmrCom7.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("MC45")) Then
+                    Com7ToSend.Add("AT^SMONC")
+                    Me.tmrCom7.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("XT55")) Then
+                    Com7ToSend.Add("AT^SMONC")
+                    Me.tmrCom7.Interval += 1000
+                End If
+                If (Not (Phone(PhoneNr).RSSIOK)) Then
+                    Com7ToSend.Add("AT+CIND?")
+                End If
+                Try
+                    serialPortCom7.Write("AT+CREG=2;+CREG?;+COPS?;+CSQ" & Chr(13) & Chr(10))
+                Catch expErrSer As Exception
+                    Me.StatusLabel2.Text = "TC7:" & expErrSer.Message
+                    Me.StatusLabel2.BackColor = Color.Red
+                End Try
+                Com7Last = ""
+            End If
+        ElseIf (Not (Phone(PhoneNr).Connected)) Then
+            Me.btnConnectCom7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Phone(PhoneNr).Connected = False
+            Me.btnConnectCom7.Tag = "0"
+            Me.btnConnectCom7.Text = "Connect"
+
+            Phone(PhoneNr).Model = ""
+            Phone(PhoneNr).ModelC = ""
+            Phone(PhoneNr).Vendor = ""
+            Phone(PhoneNr).Battery = 0
+            Phone(PhoneNr).RegInt = -1
+
+            MeasCurr(PhoneNr).Carrier = 0
+            MeasCurr(PhoneNr).CID = 0
+            MeasCurr(PhoneNr).LAC = 0
+            MeasCurr(PhoneNr).RNC = 0
+            MeasCurr(PhoneNr).Lat = 0
+            MeasCurr(PhoneNr).Lon = 0
+            MeasCurr(PhoneNr).SigRSSI = 0
+            Me.box7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID1_7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID2_7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID3_7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID4_7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID5_7.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblLAC7.BackColor = Color.FromKnownColor(KnownColor.Control)
+
+            Com7History.Clear()
+            Com7HistoryFull.Clear()
+        Else
+            Me.btnConnectCom7.Tag = "0"
+            Me.btnConnectCom7.Text = "Connect"
+            ConnectCom(serialPortCom7, Me.btnConnectCom7, Me.cmbCom7, Com7ToSend, Me.cmbCom7.Text, PhoneNr)
+        End If
+
+        If (Phone(PhoneNr) Is Nothing) Then
+            Exit Sub
+        End If
+
+        Dim strName As String
+        strName = "Phone " & PhoneNr.ToString & ": " & Phone(PhoneNr).Vendor
+        If (Phone(PhoneNr).Model <> "") Then
+            strName = strName & "-" & Phone(PhoneNr).Model
+        End If
+        If (Phone(PhoneNr).ModelC <> "") Then
+            strName = strName & "-" & Phone(PhoneNr).ModelC
+        End If
+        If (Phone(PhoneNr).RegStr <> "") Then
+            strName = strName & " (" & Phone(PhoneNr).RegStr & ")"
+        End If
+        If (Phone(PhoneNr).Battery > 0 And Phone(PhoneNr).Battery < 180) Then
+            strName = strName & " Batt: " & Phone(PhoneNr).Battery.ToString & "%"
+        End If
+        If (Me.box7.Text <> strName) Then
+            Me.box7.Text = strName
+        End If
+
+        If (Phone(PhoneNr).RegInt = 0 Or Phone(PhoneNr).RegInt = 3) Then
+            Me.lblCellInfo7.Text = Phone(PhoneNr).RegStr
+            Me.lblCellInfo7.BackColor = Color.Orange
+        End If
+
+        If (Phone(PhoneNr).RegInt = 1) Then
+            Me.cmdNetSel1Com7.Visible = False
+            Me.cmdNetSel2Com7.Visible = False
+            Me.cmdNetSel3Com7.Visible = False
+            Me.cmdNetSel4Com7.Visible = False
+        Else
+            Me.cmdNetSel1Com7.Visible = True
+            Me.cmdNetSel2Com7.Visible = True
+            Me.cmdNetSel3Com7.Visible = True
+            Me.cmdNetSel4Com7.Visible = True
+        End If
+
+        Dim SigPerc As Single
+        SigPerc = ((MeasCurr(PhoneNr).SigRSSI + 113) * 100) / 62
+        If (MeasCurr(PhoneNr).SigRSSI < -10) Then
+            DrawRSSI(Pic7, MeasCurr(PhoneNr).SigRSSI.ToString & "", SigPerc, Nothing)
+        Else
+            DrawRSSI(Pic7, "", -10, Nothing) 'SigPerc=-10 to suppress data loading in DrawRSSI
+        End If
+
+
+        Me.lblLAC7.Text = MeasCurr(PhoneNr).LAC.ToString("00000")
+        Me.lblOper7.Text = MeasCurr(PhoneNr).Carrier.ToString
+        If (MeasCurr(PhoneNr).RNC > 0) Then
+            Me.lblOper7.Text = Me.lblOper7.Text & " 3G"
+            Me.lblOper7.BackColor = Color.LightSeaGreen
+        Else
+            Me.lblOper7.BackColor = Me.box7.BackColor
+            If (MeasCurr(PhoneNr).Channel > 0) Then
+                Me.lblOper7.Text = Me.lblOper7.Text & " [" & MeasCurr(PhoneNr).BandShort & "]"
+            End If
+        End If
+
+        Me.lblCID1_7.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(0, 1)
+        Me.lblCID2_7.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(1, 1)
+        Me.lblCID3_7.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(2, 1)
+        Me.lblCID4_7.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(3, 1)
+        Me.lblCID5_7.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(4, 1)
+        Dim showingKnownCellInLowerSquare As Boolean
+        showingKnownCellInLowerSquare = False
+        If ((MeasCurr(PhoneNr).Carrier > 0) And (MeasCurr(PhoneNr).LAC > 0) And MeasCurr(PhoneNr).CID > 0) Then
+            Dim kz As CLFClassVal
+            kz = CLFClassVal.GetKnownCell(MeasCurr(PhoneNr).CID, MeasCurr(PhoneNr).LAC, MeasCurr(PhoneNr).Carrier, KnownCells)
+            If Not IsNothing(kz) Then
+                Me.lblCellInfo7.Text = kz.Name
+                If kz.CoordE <> 0 And kz.CoordN <> 0 Then
+                    showingKnownCellInLowerSquare = True
+                    Me.lblCellInfo7.BackColor = Color.FromArgb(63, 255, 63)
+                    If MeasCurr(PhoneNr).Lat <> 0 Then
+                        Me.lblCellInfo7.Text = Me.lblCellInfo7.Text & " =>" & GISClass.Entfernung(MeasCurr(PhoneNr).Lat, MeasCurr(PhoneNr).Lon, kz.CoordN, kz.CoordE).ToString("00") & "m"
+                    End If
+                Else
+                    Me.lblCellInfo7.BackColor = Color.Yellow
+                End If
+                MeasCurr(PhoneNr).Name = kz.Name
+            Else
+                Me.lblCellInfo7.Text = "UNKNOWN CELL"
+                Me.lblCellInfo7.BackColor = Color.Red
+                ' Compared below to pick the unknown-cell beep; both must match.
+                MeasCurr(PhoneNr).Name = "unknown cell"
+                Dim strS As String
+                strS = CLFClassVal.FindXCIDname(MeasCurr(PhoneNr).Carrier.ToString & MeasCurr(PhoneNr).CIDstr, KnownCells, KCl, KCu)
+                If (strS <> "") Then
+                    Me.lblCellInfo7.Text = "?: " & strS
+                    Me.lblCellInfo7.BackColor = Color.Orange
+                    MeasCurr(PhoneNr).Name = "?: " & strS
+                End If
+            End If
+        Else
+            Me.lblCellInfo7.Text = ""
+            Me.lblCellInfo7.BackColor = Me.box7.BackColor
+        End If
+
+        ' Same bit flags as on COM5: 4 for the area code, 2^5 to 2^9 for the five cell-number
+        ' digits.
+        LogType = CheckLogging(MeasCurr(PhoneNr), MeasLogged(PhoneNr))
+        'logtype=2: change in band
+        'logtype=3: change in cellname
+        If (LogType > 0) Then
+            ' Known cells with coordinates are not logged, but MeasLogged is still updated.
+            If (My.Settings.DontLogKnownCells And showingKnownCellInLowerSquare) Then
+            Else
+                DoLogging(MeasCurr(PhoneNr), Nothing, "")
+            End If
+            MeasLogged(PhoneNr) = MeasCurr(PhoneNr)
+            ' Newest entry first.
+            Com7HistoryFull.Add(MeasCurr(PhoneNr), , 1)
+            If LogType > 1 Then
+                Com7History.Add(MeasCurr(PhoneNr), , 1)
+                If (MeasCurr(PhoneNr).Name = "unknown cell" And My.Settings.BeepOnUnkownCells) Then
+                    SoundNewCell(PhoneNr)
+                Else
+                    If (My.Settings.BeepOnCellChange) Then
+                        SoundCellChange(PhoneNr)
+                    End If
+                End If
+                LastChangeID = PhoneNr
+                LastChangeTime = Now
+                LastChangeText = PhoneNr.ToString & ": " & CLFClass.CarrierNameShort(MeasCurr(PhoneNr).Carrier)
+                If (LogType And 4) > 0 Then
+                    Me.lblLAC7.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblLAC7.BackColor = Me.box7.BackColor
+                End If
+                If (LogType And 2 ^ 5) > 0 Then
+                    Me.lblCID1_7.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID1_7.BackColor = Me.box7.BackColor
+                End If
+                If (LogType And 2 ^ 6) > 0 Then
+                    Me.lblCID2_7.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID2_7.BackColor = Me.box7.BackColor
+                End If
+                If (LogType And 2 ^ 7) > 0 Then
+                    Me.lblCID3_7.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID3_7.BackColor = Me.box7.BackColor
+                End If
+                If (LogType And 2 ^ 8) > 0 Then
+                    Me.lblCID4_7.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID4_7.BackColor = Me.box7.BackColor
+                End If
+                If (LogType And 2 ^ 9) > 0 Then
+                    Me.lblCID5_7.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID5_7.BackColor = Me.box7.BackColor
+                End If
+                Me.lblCID1_7.ForeColor = Color.Black
+                Me.lblCID2_7.ForeColor = Color.Black
+                Me.lblCID3_7.ForeColor = Color.Black
+                Me.lblCID4_7.ForeColor = Color.Black
+                Me.lblCID5_7.ForeColor = Color.Black
+                Select Case MeasCurr(PhoneNr).Carrier
+                    Case 26201
+                        Me.lblCID5_7.ForeColor = Color.DarkRed
+                    Case 26202
+                        Me.lblCID5_7.ForeColor = Color.DarkRed
+                    Case 26203
+                        Me.lblCID4_7.ForeColor = Color.DarkRed
+                    Case 26207
+                        Me.lblCID1_7.ForeColor = Color.DarkRed
+                End Select
+                LabelSize(PhoneNr)
+            End If
+        End If
+
+
+        ' Walks Count-1 down to 1, so the newest entry ends at the bottom and the entry at index
+        ' Count is not shown.
+        For IntTmp = Com7History.Count - 1 To 1 Step -1
+            meas = Com7History(IntTmp)
+            Me.lblCellInfo7.Text = Me.lblCellInfo7.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
+
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Poll tick for phone 8, as tmrCom6_Tick for phone 6.
+    ''' </summary>
+    Private Sub tmrCom8_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom8.Tick
+        ' On Mono (no DataReceived) this phone's replies are read before its next command goes out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom8.IsOpen Then Com8DataReceived(serialPortCom8, Nothing)
+        Dim IntTmp As Integer, meas As GSMMeasClass
+        Dim LogType As Integer
+        Dim PhoneNr As Integer
+
+        PhoneNr = 8
+
+        If Phone(PhoneNr) Is Nothing Then Exit Sub
+
+        If (StatusFreeze) Then
+            box8.BackColor = Color.Red
+            Exit Sub
+        End If
+        ' Watchdog: closes the port after Com8Timeout seconds without good data. The reset of
+        ' LastGoodData keeps it from firing again at once.
+        If ((Phone(PhoneNr).Connected And Now.Subtract(Phone(PhoneNr).LastGoodData).TotalSeconds > Com8Timeout) And serialPortCom8.IsOpen) Then
+            Phone(PhoneNr).LastGoodData = Now
+            Me.lblCellInfo8.BackColor = Color.Blue
+            Me.lblCellInfo8.Refresh()
+            Me.tmrCom8.Interval = 5000
+            Console.Beep(1000, 100)
+            Console.Beep(250, 400)
+            serialPortCom8.Close()
+            Exit Sub
+        End If
+        If (serialPortCom8.IsOpen) Then
+            Me.btnConnectCom8.BackColor = Color.FromArgb(63, 255, 63)
+            If (Com8ToSend.Count > 0) Then
+                Me.tmrCom8.Interval = 351
+                Dim CmdToSend As String
+                ' Item 1 is the oldest entry. Entries not starting with "AT" are dropped unsent.
+                CmdToSend = Com8ToSend(1).ToString
+                If (CmdToSend.StartsWith("AT")) Then
+                    serialPortCom8.Write(CmdToSend & "" & Chr(13) & Chr(10))
+                    Com8Last = CmdToSend
+                End If
+                Com8ToSend.Remove(1)
+            Else
+                Me.tmrCom8.Interval = 1251
+                If (Now.Second < 2) Then
+                    Com8ToSend.Add("AT+CBC")
+                End If
+                ' Seconds 0, 1, 20, 21, 40 and 41. Only the first CSCB argument differs between
+                ' the branches.
+                If (Now.Second Mod 20 < 2) Then
+                    If My.Settings.LogCellBroadcast Then
+                        Com8ToSend.Add("AT+CNMI=1,0,2,0,1")
+                        Com8ToSend.Add("AT+CSCB=1,""" & "" & """,""" & "" & """")
+                    Else
+                        Com8ToSend.Add("AT+CNMI=1,0,2,0,1")
+                        Com8ToSend.Add("AT+CSCB=0,""" & "" & """,""" & "" & """")
+                    End If
+                End If
+                If (Phone(PhoneNr).Model.Contains("GS64") Or Phone(PhoneNr).ModelC.Contains("GS64")) Then
+                    Com8ToSend.Add("AT*E2EMM=1")
+                    Me.tmrCom8.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("TC35")) Then
+                    Com8ToSend.Add("AT^SMONC")
+                    Me.tmrCom8.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("MC35i")) Then
+                    Com8ToSend.Add("AT^SMONC")
+                    Me.tmrCom8.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("MC75")) Then
+                    Com8ToSend.Add("AT^SMONC")
+                    Me.tmrCom8.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("MC45")) Then
+                    Com8ToSend.Add("AT^SMONC")
+                    Me.tmrCom8.Interval += 1000
+                End If
+                If (Phone(PhoneNr).Model.Contains("XT55")) Then
+                    Com8ToSend.Add("AT^SMONC")
+                    Me.tmrCom8.Interval += 1000
+                End If
+                If (Not (Phone(PhoneNr).RSSIOK)) Then
+                    Com8ToSend.Add("AT+CIND?")
+                End If
+                Try
+                    serialPortCom8.Write("AT+CREG=2;+CREG?;+COPS?;+CSQ" & Chr(13) & Chr(10))
+                Catch expErrSer As Exception
+                    Me.StatusLabel2.Text = "TC8:" & expErrSer.Message
+                    Me.StatusLabel2.BackColor = Color.Red
+                End Try
+                Com8Last = ""
+            End If
+        ElseIf (Not (Phone(PhoneNr).Connected)) Then
+            Me.btnConnectCom8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Phone(PhoneNr).Connected = False
+            Me.btnConnectCom8.Tag = "0"
+            Me.btnConnectCom8.Text = "Connect"
+
+            Phone(PhoneNr).Model = ""
+            Phone(PhoneNr).ModelC = ""
+            Phone(PhoneNr).Vendor = ""
+            Phone(PhoneNr).Battery = 0
+            Phone(PhoneNr).RegInt = -1
+
+            MeasCurr(PhoneNr).Carrier = 0
+            MeasCurr(PhoneNr).CID = 0
+            MeasCurr(PhoneNr).LAC = 0
+            MeasCurr(PhoneNr).RNC = 0
+            MeasCurr(PhoneNr).Lat = 0
+            MeasCurr(PhoneNr).Lon = 0
+            MeasCurr(PhoneNr).SigRSSI = 0
+            Me.box8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID1_8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID2_8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID3_8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID4_8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblCID5_8.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Me.lblLAC8.BackColor = Color.FromKnownColor(KnownColor.Control)
+
+            Com8History.Clear()
+            Com8HistoryFull.Clear()
+        Else
+            Me.btnConnectCom8.Tag = "0"
+            Me.btnConnectCom8.Text = "Connect"
+            ConnectCom(serialPortCom8, Me.btnConnectCom8, Me.cmbCom8, Com8ToSend, Me.cmbCom8.Text, PhoneNr)
+        End If
+
+        If (Phone(PhoneNr) Is Nothing) Then
+            Exit Sub
+        End If
+
+        Dim strName As String
+        strName = "Phone " & PhoneNr.ToString & ": " & Phone(PhoneNr).Vendor
+        If (Phone(PhoneNr).Model <> "") Then
+            strName = strName & "-" & Phone(PhoneNr).Model
+        End If
+        If (Phone(PhoneNr).ModelC <> "") Then
+            strName = strName & "-" & Phone(PhoneNr).ModelC
+        End If
+        If (Phone(PhoneNr).RegStr <> "") Then
+            strName = strName & " (" & Phone(PhoneNr).RegStr & ")"
+        End If
+        If (Phone(PhoneNr).Battery > 0 And Phone(PhoneNr).Battery < 180) Then
+            strName = strName & " Batt: " & Phone(PhoneNr).Battery.ToString & "%"
+        End If
+        If (Me.box8.Text <> strName) Then
+            Me.box8.Text = strName
+        End If
+
+        If (Phone(PhoneNr).RegInt = 0 Or Phone(PhoneNr).RegInt = 3) Then
+            Me.lblCellInfo8.Text = Phone(PhoneNr).RegStr
+            Me.lblCellInfo8.BackColor = Color.Orange
+        End If
+
+        If (Phone(PhoneNr).RegInt = 1) Then
+            Me.cmdNetSel1Com8.Visible = False
+            Me.cmdNetSel2Com8.Visible = False
+            Me.cmdNetSel3Com8.Visible = False
+            Me.cmdNetSel4Com8.Visible = False
+        Else
+            Me.cmdNetSel1Com8.Visible = True
+            Me.cmdNetSel2Com8.Visible = True
+            Me.cmdNetSel3Com8.Visible = True
+            Me.cmdNetSel4Com8.Visible = True
+        End If
+
+        Dim SigPerc As Single
+        SigPerc = ((MeasCurr(PhoneNr).SigRSSI + 113) * 100) / 62
+        If (MeasCurr(PhoneNr).SigRSSI < -10) Then
+            DrawRSSI(Pic8, MeasCurr(PhoneNr).SigRSSI.ToString & "", SigPerc, Nothing)
+        Else
+            DrawRSSI(Pic8, "", -10, Nothing) 'SigPerc=-10 to suppress data loading in DrawRSSI
+        End If
+
+
+        Me.lblLAC8.Text = MeasCurr(PhoneNr).LAC.ToString("00000")
+        Me.lblOper8.Text = MeasCurr(PhoneNr).Carrier.ToString
+        If (MeasCurr(PhoneNr).RNC > 0) Then
+            Me.lblOper8.Text = Me.lblOper8.Text & " 3G"
+            Me.lblOper8.BackColor = Color.LightSeaGreen
+        Else
+            Me.lblOper8.BackColor = Me.box8.BackColor
+            If (MeasCurr(PhoneNr).Channel > 0) Then
+                Me.lblOper8.Text = Me.lblOper8.Text & " [" & MeasCurr(PhoneNr).BandShort & "]"
+            End If
+        End If
+
+        Me.lblCID1_8.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(0, 1)
+        Me.lblCID2_8.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(1, 1)
+        Me.lblCID3_8.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(2, 1)
+        Me.lblCID4_8.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(3, 1)
+        Me.lblCID5_8.Text = MeasCurr(PhoneNr).CID.ToString("00000").Substring(4, 1)
+        Dim showingKnownCellInLowerSquare As Boolean
+        showingKnownCellInLowerSquare = False
+        If ((MeasCurr(PhoneNr).Carrier > 0) And (MeasCurr(PhoneNr).LAC > 0) And MeasCurr(PhoneNr).CID > 0) Then
+            Dim kz As CLFClassVal
+            kz = CLFClassVal.GetKnownCell(MeasCurr(PhoneNr).CID, MeasCurr(PhoneNr).LAC, MeasCurr(PhoneNr).Carrier, KnownCells)
+            If Not IsNothing(kz) Then
+                Me.lblCellInfo8.Text = kz.Name
+                If kz.CoordE <> 0 And kz.CoordN <> 0 Then
+                    showingKnownCellInLowerSquare = True
+                    Me.lblCellInfo8.BackColor = Color.FromArgb(63, 255, 63)
+                    If MeasCurr(PhoneNr).Lat <> 0 Then
+                        Me.lblCellInfo8.Text = Me.lblCellInfo8.Text & " =>" & GISClass.Entfernung(MeasCurr(PhoneNr).Lat, MeasCurr(PhoneNr).Lon, kz.CoordN, kz.CoordE).ToString("00") & "m"
+                    End If
+                Else
+                    Me.lblCellInfo8.BackColor = Color.Yellow
+                End If
+                MeasCurr(PhoneNr).Name = kz.Name
+            Else
+                Me.lblCellInfo8.Text = "UNKNOWN CELL"
+                Me.lblCellInfo8.BackColor = Color.Red
+                ' Compared below to pick the unknown-cell beep; both must match.
+                MeasCurr(PhoneNr).Name = "unknown cell"
+                Dim strS As String
+                strS = CLFClassVal.FindXCIDname(MeasCurr(PhoneNr).Carrier.ToString & MeasCurr(PhoneNr).CIDstr, KnownCells, KCl, KCu)
+                If (strS <> "") Then
+                    Me.lblCellInfo8.Text = "?: " & strS
+                    Me.lblCellInfo8.BackColor = Color.Orange
+                    MeasCurr(PhoneNr).Name = "?: " & strS
+                End If
+            End If
+        Else
+            Me.lblCellInfo8.Text = ""
+            Me.lblCellInfo8.BackColor = Me.box8.BackColor
+        End If
+
+        ' Same bit flags as on COM5: 4 for the area code, 2^5 to 2^9 for the five cell-number
+        ' digits.
+        LogType = CheckLogging(MeasCurr(PhoneNr), MeasLogged(PhoneNr))
+        'logtype=2: change in band
+        'logtype=3: change in cellname
+        If (LogType > 0) Then
+            ' Known cells with coordinates are not logged, but MeasLogged is still updated.
+            If (My.Settings.DontLogKnownCells And showingKnownCellInLowerSquare) Then
+            Else
+                DoLogging(MeasCurr(PhoneNr), Nothing, "")
+            End If
+            MeasLogged(PhoneNr) = MeasCurr(PhoneNr)
+            ' Newest entry first.
+            Com8HistoryFull.Add(MeasCurr(PhoneNr), , 1)
+            If LogType > 1 Then
+                Com8History.Add(MeasCurr(PhoneNr), , 1)
+                If (MeasCurr(PhoneNr).Name = "unknown cell" And My.Settings.BeepOnUnkownCells) Then
+                    SoundNewCell(PhoneNr)
+                Else
+                    If (My.Settings.BeepOnCellChange) Then
+                        SoundCellChange(PhoneNr)
+                    End If
+                End If
+                LastChangeID = PhoneNr
+                LastChangeTime = Now
+                LastChangeText = PhoneNr.ToString & ": " & CLFClass.CarrierNameShort(MeasCurr(PhoneNr).Carrier)
+                If (LogType And 4) > 0 Then
+                    Me.lblLAC8.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblLAC8.BackColor = Me.box8.BackColor
+                End If
+                If (LogType And 2 ^ 5) > 0 Then
+                    Me.lblCID1_8.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID1_8.BackColor = Me.box8.BackColor
+                End If
+                If (LogType And 2 ^ 6) > 0 Then
+                    Me.lblCID2_8.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID2_8.BackColor = Me.box8.BackColor
+                End If
+                If (LogType And 2 ^ 7) > 0 Then
+                    Me.lblCID3_8.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID3_8.BackColor = Me.box8.BackColor
+                End If
+                If (LogType And 2 ^ 8) > 0 Then
+                    Me.lblCID4_8.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID4_8.BackColor = Me.box8.BackColor
+                End If
+                If (LogType And 2 ^ 9) > 0 Then
+                    Me.lblCID5_8.BackColor = Color.LightSteelBlue
+                Else
+                    Me.lblCID5_8.BackColor = Me.box8.BackColor
+                End If
+                Me.lblCID1_8.ForeColor = Color.Black
+                Me.lblCID2_8.ForeColor = Color.Black
+                Me.lblCID3_8.ForeColor = Color.Black
+                Me.lblCID4_8.ForeColor = Color.Black
+                Me.lblCID5_8.ForeColor = Color.Black
+                Select Case MeasCurr(PhoneNr).Carrier
+                    Case 26201
+                        Me.lblCID5_8.ForeColor = Color.DarkRed
+                    Case 26202
+                        Me.lblCID5_8.ForeColor = Color.DarkRed
+                    Case 26203
+                        Me.lblCID4_8.ForeColor = Color.DarkRed
+                    Case 26207
+                        Me.lblCID1_8.ForeColor = Color.DarkRed
+                End Select
+                LabelSize(PhoneNr)
+            End If
+        End If
+
+
+        ' Walks Count-1 down to 1, so the newest entry ends at the bottom and the entry at index
+        ' Count is not shown.
+        For IntTmp = Com8History.Count - 1 To 1 Step -1
+            meas = Com8History(IntTmp)
+            Me.lblCellInfo8.Text = Me.lblCellInfo8.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
 
         Next
     End Sub

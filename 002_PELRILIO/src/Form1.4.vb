@@ -117,4 +117,43 @@ Partial Public Class Form1
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         FrmXAboutBox.ShowDialog()
     End Sub
+
+    ''' <summary>
+    ''' A click on D1, D2, E+ or O2 asks the phone to register on the operator in the label's Tag.
+    ''' </summary>
+    Private Sub cmdNetSelCom1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com1.Click, cmdNetSel2Com1.Click, cmdNetSel3Com1.Click, cmdNetSel4Com1.Click
+        Com1ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com2.Click, cmdNetSel2Com2.Click, cmdNetSel3Com2.Click, cmdNetSel4Com2.Click
+        Com2ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com3.Click, cmdNetSel2Com3.Click, cmdNetSel3Com3.Click, cmdNetSel4Com3.Click
+        Com3ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com4.Click, cmdNetSel2Com4.Click, cmdNetSel3Com4.Click, cmdNetSel4Com4.Click
+        Com4ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com5.Click, cmdNetSel2Com5.Click, cmdNetSel3Com5.Click, cmdNetSel4Com5.Click
+        Com5ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com6.Click, cmdNetSel2Com6.Click, cmdNetSel3Com6.Click, cmdNetSel4Com6.Click
+        Com6ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com7.Click, cmdNetSel2Com7.Click, cmdNetSel3Com7.Click, cmdNetSel4Com7.Click
+        Com7ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub cmdNetSelCom8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNetSel1Com8.Click, cmdNetSel2Com8.Click, cmdNetSel3Com8.Click, cmdNetSel4Com8.Click
+        Com8ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
+    End Sub
+
+    Private Sub PinTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PinTextBox1.TextChanged
+        My.Settings.Pin1 = PinTextBox1.Text
+    End Sub
 End Class

@@ -123,6 +123,10 @@ Partial Public Class Form1
                 If serialPortCom2.IsOpen AndAlso serialPortCom2.BytesToRead > 0 Then Com2DataReceived(serialPortCom2, Nothing)
                 If serialPortCom3.IsOpen AndAlso serialPortCom3.BytesToRead > 0 Then Com3DataReceived(serialPortCom3, Nothing)
                 If serialPortCom4.IsOpen AndAlso serialPortCom4.BytesToRead > 0 Then Com4DataReceived(serialPortCom4, Nothing)
+                If serialPortCom5.IsOpen AndAlso serialPortCom5.BytesToRead > 0 Then Com5DataReceived(serialPortCom5, Nothing)
+                If serialPortCom6.IsOpen AndAlso serialPortCom6.BytesToRead > 0 Then Com6DataReceived(serialPortCom6, Nothing)
+                If serialPortCom7.IsOpen AndAlso serialPortCom7.BytesToRead > 0 Then Com7DataReceived(serialPortCom7, Nothing)
+                If serialPortCom8.IsOpen AndAlso serialPortCom8.BytesToRead > 0 Then Com8DataReceived(serialPortCom8, Nothing)
             End If
 
             ' Position and fix are zeroed when GPSInfo.TimeStamp is over 10 s old, which turns the

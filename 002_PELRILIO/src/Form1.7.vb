@@ -687,6 +687,426 @@ Partial Public Class Form1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Same logic as Com1DataReceived, for port 5, with the error prefix "DR5:".
+    ''' </summary>
+    Private Sub Com5DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom5.DataReceived
+        Dim ComData As String
+        Try
+            Com5Timeout = ComDefaultTimeout
+            If Com5Data <> "" Then
+                If Com5Data.Contains("AT+") Then
+                    Com5Data = ""
+                    Exit Sub
+                Else
+                    Do While serialPortCom5.BytesToRead > 0
+                        Com5Data += serialPortCom5.ReadLine
+                    Loop
+                    If (Com5Data.Contains("OK") Or Com5Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com5Data)
+                        Com5Data = ""
+                        Exit Sub
+                    End If
+                End If
+            End If
+            Do While serialPortCom5.BytesToRead > 0
+                ComData = serialPortCom5.ReadLine
+                If ComData.StartsWith("*E2EMM:") Then
+                    Com5Data = ComData
+                    Do While serialPortCom5.BytesToRead > 0
+                        Com5Data += serialPortCom5.ReadLine
+                    Loop
+                    If (Com5Data.Contains("OK") Or Com5Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com5Data)
+                        Com5Data = ""
+                        Exit Sub
+                    End If
+                End If
+
+                If ComData.StartsWith("^SMONC:") Then
+                    Do While serialPortCom5.BytesToRead > 0
+                        Com5Data += serialPortCom5.ReadLine
+                    Loop
+                    If (Com5Data.Contains(vbCr) Or Com5Data.Contains(vbLf)) Then
+                        ProcNCells(Com5Data)
+                        Com5Data = ""
+                        Exit Sub
+                    End If
+
+                End If
+                If ComData.StartsWith("AT") AndAlso serialPortCom5.BytesToRead > 0 Then
+                    Dim ComResponse As String
+                    ComResponse = serialPortCom5.ReadLine
+                    ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                    ComResponse = Replace(ComResponse, vbLf, "")
+                    If ComResponse IsNot Nothing Then
+                        If ComResponse.StartsWith("*E2EMM:") Then
+                            Com5Data = ComResponse
+                            Exit Sub
+                        End If
+                        If ComResponse.StartsWith("^SMONC") Then
+                            ProcNCells(ComResponse)
+                            Com5Data = ""
+                            Exit Sub
+                        End If
+                        ProcComData(ComData.Trim, ComResponse.Trim, 5)
+
+                        Com5Last = ""
+                    ElseIf serialPortCom5.BytesToRead > 0 Then
+                        ComResponse = serialPortCom5.ReadLine
+                        ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                        ComResponse = Replace(ComResponse, vbLf, "")
+                        ProcComData(ComData.Trim, ComResponse.Trim, 5)
+                        Com5Last = ""
+                    End If
+                ElseIf Not ComData.StartsWith("+") And serialPortCom5.BytesToRead > 0 AndAlso Com5Last.Length > 2 Then
+                    Dim DataToProcess As String
+                    DataToProcess = serialPortCom5.ReadLine
+                    DataToProcess = Replace(DataToProcess.Trim, vbCr, "")
+                    DataToProcess = Replace(DataToProcess, vbLf, "")
+                    If DataToProcess IsNot Nothing AndAlso Not DataToProcess.StartsWith("+") AndAlso Not DataToProcess.StartsWith("^") Then
+                        ProcComData(Com5Last, DataToProcess.Trim, 5)
+
+                        Com5Last = ""
+                    End If
+
+                    If DataToProcess IsNot Nothing AndAlso DataToProcess.StartsWith("^SMONC") Then
+                        ProcNCells(DataToProcess)
+                        Com5Data = ""
+                        Exit Sub
+                    End If
+                Else
+                    Dim OldData As String = ""
+                    If ComData.StartsWith("+CBM:") Then
+                        OldData = ComData
+                        ComData = serialPortCom5.ReadLine
+                    End If
+
+                    ProcComData(OldData, ComData, 5)
+                End If
+
+            Loop
+        Catch ex As Exception
+            StatusLabel2.Text = "DR5:" + ex.Message
+            StatusLabel2.BackColor = Color.Red
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Same logic as Com1DataReceived, for port 6, with the error prefix "DR6:".
+    ''' </summary>
+    Private Sub Com6DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom6.DataReceived
+        Dim ComData As String
+        Try
+            Com6Timeout = ComDefaultTimeout
+            If Com6Data <> "" Then
+                If Com6Data.Contains("AT+") Then
+                    Com6Data = ""
+                    Exit Sub
+                Else
+                    Do While serialPortCom6.BytesToRead > 0
+                        Com6Data += serialPortCom6.ReadLine
+                    Loop
+                    If (Com6Data.Contains("OK") Or Com6Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com6Data)
+                        Com6Data = ""
+                        Exit Sub
+                    End If
+                End If
+            End If
+            Do While serialPortCom6.BytesToRead > 0
+                ComData = serialPortCom6.ReadLine
+                If ComData.StartsWith("*E2EMM:") Then
+                    Com6Data = ComData
+                    Do While serialPortCom6.BytesToRead > 0
+                        Com6Data += serialPortCom6.ReadLine
+                    Loop
+                    If (Com6Data.Contains("OK") Or Com6Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com6Data)
+                        Com6Data = ""
+                        Exit Sub
+                    End If
+                End If
+
+                If ComData.StartsWith("^SMONC:") Then
+                    Do While serialPortCom6.BytesToRead > 0
+                        Com6Data += serialPortCom6.ReadLine
+                    Loop
+                    If (Com6Data.Contains(vbCr) Or Com6Data.Contains(vbLf)) Then
+                        ProcNCells(Com6Data)
+                        Com6Data = ""
+                        Exit Sub
+                    End If
+
+                End If
+                If ComData.StartsWith("AT") AndAlso serialPortCom6.BytesToRead > 0 Then
+                    Dim ComResponse As String
+                    ComResponse = serialPortCom6.ReadLine
+                    ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                    ComResponse = Replace(ComResponse, vbLf, "")
+                    If ComResponse IsNot Nothing Then
+                        If ComResponse.StartsWith("*E2EMM:") Then
+                            Com6Data = ComResponse
+                            Exit Sub
+                        End If
+                        If ComResponse.StartsWith("^SMONC") Then
+                            ProcNCells(ComResponse)
+                            Com6Data = ""
+                            Exit Sub
+                        End If
+                        ProcComData(ComData.Trim, ComResponse.Trim, 6)
+
+                        Com6Last = ""
+                    ElseIf serialPortCom6.BytesToRead > 0 Then
+                        ComResponse = serialPortCom6.ReadLine
+                        ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                        ComResponse = Replace(ComResponse, vbLf, "")
+                        ProcComData(ComData.Trim, ComResponse.Trim, 6)
+                        Com6Last = ""
+                    End If
+                ElseIf Not ComData.StartsWith("+") And serialPortCom6.BytesToRead > 0 AndAlso Com6Last.Length > 2 Then
+                    Dim DataToProcess As String
+                    DataToProcess = serialPortCom6.ReadLine
+                    DataToProcess = Replace(DataToProcess.Trim, vbCr, "")
+                    DataToProcess = Replace(DataToProcess, vbLf, "")
+                    If DataToProcess IsNot Nothing AndAlso Not DataToProcess.StartsWith("+") AndAlso Not DataToProcess.StartsWith("^") Then
+                        ProcComData(Com6Last, DataToProcess.Trim, 6)
+
+                        Com6Last = ""
+                    End If
+
+                    If DataToProcess IsNot Nothing AndAlso DataToProcess.StartsWith("^SMONC") Then
+                        ProcNCells(DataToProcess)
+                        Com6Data = ""
+                        Exit Sub
+                    End If
+                Else
+                    Dim OldData As String = ""
+                    If ComData.StartsWith("+CBM:") Then
+                        OldData = ComData
+                        ComData = serialPortCom6.ReadLine
+                    End If
+
+                    ProcComData(OldData, ComData, 6)
+                End If
+
+            Loop
+        Catch ex As Exception
+            StatusLabel2.Text = "DR6:" + ex.Message
+            StatusLabel2.BackColor = Color.Red
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Same logic as Com1DataReceived, for port 7, with the error prefix "DR7:".
+    ''' </summary>
+    Private Sub Com7DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom7.DataReceived
+        Dim ComData As String
+        Try
+            Com7Timeout = ComDefaultTimeout
+            If Com7Data <> "" Then
+                If Com7Data.Contains("AT+") Then
+                    Com7Data = ""
+                    Exit Sub
+                Else
+                    Do While serialPortCom7.BytesToRead > 0
+                        Com7Data += serialPortCom7.ReadLine
+                    Loop
+                    If (Com7Data.Contains("OK") Or Com7Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com7Data)
+                        Com7Data = ""
+                        Exit Sub
+                    End If
+                End If
+            End If
+            Do While serialPortCom7.BytesToRead > 0
+                ComData = serialPortCom7.ReadLine
+                If ComData.StartsWith("*E2EMM:") Then
+                    Com7Data = ComData
+                    Do While serialPortCom7.BytesToRead > 0
+                        Com7Data += serialPortCom7.ReadLine
+                    Loop
+                    If (Com7Data.Contains("OK") Or Com7Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com7Data)
+                        Com7Data = ""
+                        Exit Sub
+                    End If
+                End If
+
+                If ComData.StartsWith("^SMONC:") Then
+                    Do While serialPortCom7.BytesToRead > 0
+                        Com7Data += serialPortCom7.ReadLine
+                    Loop
+                    If (Com7Data.Contains(vbCr) Or Com7Data.Contains(vbLf)) Then
+                        ProcNCells(Com7Data)
+                        Com7Data = ""
+                        Exit Sub
+                    End If
+
+                End If
+                If ComData.StartsWith("AT") AndAlso serialPortCom7.BytesToRead > 0 Then
+                    Dim ComResponse As String
+                    ComResponse = serialPortCom7.ReadLine
+                    ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                    ComResponse = Replace(ComResponse, vbLf, "")
+                    If ComResponse IsNot Nothing Then
+                        If ComResponse.StartsWith("*E2EMM:") Then
+                            Com7Data = ComResponse
+                            Exit Sub
+                        End If
+                        If ComResponse.StartsWith("^SMONC") Then
+                            ProcNCells(ComResponse)
+                            Com7Data = ""
+                            Exit Sub
+                        End If
+                        ProcComData(ComData.Trim, ComResponse.Trim, 7)
+
+                        Com7Last = ""
+                    ElseIf serialPortCom7.BytesToRead > 0 Then
+                        ComResponse = serialPortCom7.ReadLine
+                        ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                        ComResponse = Replace(ComResponse, vbLf, "")
+                        ProcComData(ComData.Trim, ComResponse.Trim, 7)
+                        Com7Last = ""
+                    End If
+                ElseIf Not ComData.StartsWith("+") And serialPortCom7.BytesToRead > 0 AndAlso Com7Last.Length > 2 Then
+                    Dim DataToProcess As String
+                    DataToProcess = serialPortCom7.ReadLine
+                    DataToProcess = Replace(DataToProcess.Trim, vbCr, "")
+                    DataToProcess = Replace(DataToProcess, vbLf, "")
+                    If DataToProcess IsNot Nothing AndAlso Not DataToProcess.StartsWith("+") AndAlso Not DataToProcess.StartsWith("^") Then
+                        ProcComData(Com7Last, DataToProcess.Trim, 7)
+
+                        Com7Last = ""
+                    End If
+
+                    If DataToProcess IsNot Nothing AndAlso DataToProcess.StartsWith("^SMONC") Then
+                        ProcNCells(DataToProcess)
+                        Com7Data = ""
+                        Exit Sub
+                    End If
+                Else
+                    Dim OldData As String = ""
+                    If ComData.StartsWith("+CBM:") Then
+                        OldData = ComData
+                        ComData = serialPortCom7.ReadLine
+                    End If
+
+                    ProcComData(OldData, ComData, 7)
+                End If
+
+            Loop
+        Catch ex As Exception
+            StatusLabel2.Text = "DR7:" + ex.Message
+            StatusLabel2.BackColor = Color.Red
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Same logic as Com1DataReceived, for port 8, with the error prefix "DR8:".
+    ''' </summary>
+    Private Sub Com8DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom8.DataReceived
+        Dim ComData As String
+        Try
+            Com8Timeout = ComDefaultTimeout
+            If Com8Data <> "" Then
+                If Com8Data.Contains("AT+") Then
+                    Com8Data = ""
+                    Exit Sub
+                Else
+                    Do While serialPortCom8.BytesToRead > 0
+                        Com8Data += serialPortCom8.ReadLine
+                    Loop
+                    If (Com8Data.Contains("OK") Or Com8Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com8Data)
+                        Com8Data = ""
+                        Exit Sub
+                    End If
+                End If
+            End If
+            Do While serialPortCom8.BytesToRead > 0
+                ComData = serialPortCom8.ReadLine
+                If ComData.StartsWith("*E2EMM:") Then
+                    Com8Data = ComData
+                    Do While serialPortCom8.BytesToRead > 0
+                        Com8Data += serialPortCom8.ReadLine
+                    Loop
+                    If (Com8Data.Contains("OK") Or Com8Data.Contains(vbCrLf + vbCrLf)) Then
+                        ProcNCells(Com8Data)
+                        Com8Data = ""
+                        Exit Sub
+                    End If
+                End If
+
+                If ComData.StartsWith("^SMONC:") Then
+                    Do While serialPortCom8.BytesToRead > 0
+                        Com8Data += serialPortCom8.ReadLine
+                    Loop
+                    If (Com8Data.Contains(vbCr) Or Com8Data.Contains(vbLf)) Then
+                        ProcNCells(Com8Data)
+                        Com8Data = ""
+                        Exit Sub
+                    End If
+
+                End If
+                If ComData.StartsWith("AT") AndAlso serialPortCom8.BytesToRead > 0 Then
+                    Dim ComResponse As String
+                    ComResponse = serialPortCom8.ReadLine
+                    ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                    ComResponse = Replace(ComResponse, vbLf, "")
+                    If ComResponse IsNot Nothing Then
+                        If ComResponse.StartsWith("*E2EMM:") Then
+                            Com8Data = ComResponse
+                            Exit Sub
+                        End If
+                        If ComResponse.StartsWith("^SMONC") Then
+                            ProcNCells(ComResponse)
+                            Com8Data = ""
+                            Exit Sub
+                        End If
+                        ProcComData(ComData.Trim, ComResponse.Trim, 8)
+
+                        Com8Last = ""
+                    ElseIf serialPortCom8.BytesToRead > 0 Then
+                        ComResponse = serialPortCom8.ReadLine
+                        ComResponse = Replace(ComResponse.Trim, vbCr, "")
+                        ComResponse = Replace(ComResponse, vbLf, "")
+                        ProcComData(ComData.Trim, ComResponse.Trim, 8)
+                        Com8Last = ""
+                    End If
+                ElseIf Not ComData.StartsWith("+") And serialPortCom8.BytesToRead > 0 AndAlso Com8Last.Length > 2 Then
+                    Dim DataToProcess As String
+                    DataToProcess = serialPortCom8.ReadLine
+                    DataToProcess = Replace(DataToProcess.Trim, vbCr, "")
+                    DataToProcess = Replace(DataToProcess, vbLf, "")
+                    If DataToProcess IsNot Nothing AndAlso Not DataToProcess.StartsWith("+") AndAlso Not DataToProcess.StartsWith("^") Then
+                        ProcComData(Com8Last, DataToProcess.Trim, 8)
+
+                        Com8Last = ""
+                    End If
+
+                    If DataToProcess IsNot Nothing AndAlso DataToProcess.StartsWith("^SMONC") Then
+                        ProcNCells(DataToProcess)
+                        Com8Data = ""
+                        Exit Sub
+                    End If
+                Else
+                    Dim OldData As String = ""
+                    If ComData.StartsWith("+CBM:") Then
+                        OldData = ComData
+                        ComData = serialPortCom8.ReadLine
+                    End If
+
+                    ProcComData(OldData, ComData, 8)
+                End If
+
+            Loop
+        Catch ex As Exception
+            StatusLabel2.Text = "DR8:" + ex.Message
+            StatusLabel2.BackColor = Color.Red
+        End Try
+    End Sub
+
 #End Region
 
 

@@ -44,8 +44,8 @@ Friend Module AppHost
     End Sub
 
     ' Runs one of the form's own event handlers, as the event would.
-    Public Sub Handle(ByVal f As Form, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
-        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
+    Public Sub Handle(ByVal f As Form, ByVal handler As String, Optional ByVal e As EventArgs = Nothing, Optional ByVal sender As Object = Nothing)
+        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {If(sender, f), If(e, EventArgs.Empty)})
     End Sub
 
     ' Runs an action on the first open window that matches, once it shows (for modal dialogs).
