@@ -156,4 +156,65 @@ Partial Public Class Form1
     Private Sub PinTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PinTextBox1.TextChanged
         My.Settings.Pin1 = PinTextBox1.Text
     End Sub
+
+    ''' <summary>
+    ''' Like LogNCellMin1_Click: the clicked threshold alone is checked, its Tag is the setting.
+    ''' </summary>
+    Private Sub LogNCellMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogNCellMin2.Click, LogNCellMin3.Click, LogNCellMin4.Click, LogNCellMin5.Click, LogNCellMin6.Click, LogNCellMin7.Click
+        For Each Item As ToolStripMenuItem In MenuLogNCellMinMain.DropDownItems
+            Item.Checked = Item Is sender
+        Next
+        My.Settings.NCellLogMin = CInt(Val(CType(sender, ToolStripMenuItem).Tag))
+    End Sub
+
+    Private Sub MapNCellMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapNCellMin1.Click, MapNCellMin2.Click, MapNCellMin3.Click, MapNCellMin4.Click, MapNCellMin5.Click, MapNCellMin6.Click, MapNCellMin7.Click
+        For Each Item As ToolStripMenuItem In MenuMapNCellMinMain.DropDownItems
+            Item.Checked = Item Is sender
+        Next
+        My.Settings.NCellMapMin = CInt(Val(CType(sender, ToolStripMenuItem).Tag))
+    End Sub
+
+    Private Sub LogNCellsSeparateMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogNCellsSeparateMenu.Click
+        My.Settings.NCellLogSeparate = LogNCellsSeparateMenu.Checked
+    End Sub
+
+    Private Sub LogCellBroadcastMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogCellBroadcastMenu.Click
+        My.Settings.LogCellBroadcast = Not My.Settings.LogCellBroadcast
+        LogCellBroadcastMenu.Checked = My.Settings.LogCellBroadcast
+    End Sub
+
+    ''' <summary>
+    ''' Writes the cells located by cell broadcast as CLF 3.0, one &lt;carrier&gt;_cb.clf per carrier,
+    ''' into SaveCLFDir; a relative folder lies under the program folder.
+    ''' </summary>
+    Private Sub SaveCLFMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCLFMenuItem1.Click
+        Dim CLFDir As String = My.Settings.SaveCLFDir
+        If Not IO.Path.IsPathRooted(CLFDir) Then CLFDir = My.Application.Info.DirectoryPath & "\" & CLFDir
+        If Strings.Right(CLFDir, 1) <> "\" Then CLFDir &= "\"
+        Try
+            My.Computer.FileSystem.CreateDirectory(CLFDir)
+            Dim Carriers As New List(Of Integer)
+            For Each Cell As CLFClassVal In CBCells
+                If Cell IsNot Nothing AndAlso Not Carriers.Contains(Cell.Carrier) Then Carriers.Add(Cell.Carrier)
+            Next
+            For Each Carrier As Integer In Carriers
+                Using CLFFile As New IO.StreamWriter(CLFDir & Carrier.ToString & "_cb.clf", False)
+                    For Each Cell As CLFClassVal In CBCells
+                        If Cell IsNot Nothing AndAlso Cell.Carrier = Carrier Then CLFFile.WriteLine(CLFClassVal.CLF3CLF(Cell))
+                    Next
+                End Using
+            Next
+        Catch ex As Exception
+            StatusLabel2.Text = "SaveCLF:" & ex.Message
+            StatusLabel2.BackColor = Color.Red
+        End Try
+    End Sub
+
+    Private Sub SaveCLFtoMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCLFtoMenuItem1.Click
+        Dim myPath As New FolderBrowserDialog
+        myPath.SelectedPath = My.Settings.SaveCLFDir
+        If myPath.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        My.Settings.SaveCLFDir = myPath.SelectedPath
+        SaveCLFMenuItem1_Click(sender, e)
+    End Sub
 End Class

@@ -116,18 +116,9 @@ Partial Public Class Form1
         Dim I As Integer
 
         Try
-            ' Mono never raises DataReceived, so there the waiting input goes to the same handlers here.
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then
-                If serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
-                If serialPortCom1.IsOpen AndAlso serialPortCom1.BytesToRead > 0 Then Com1DataReceived(serialPortCom1, Nothing)
-                If serialPortCom2.IsOpen AndAlso serialPortCom2.BytesToRead > 0 Then Com2DataReceived(serialPortCom2, Nothing)
-                If serialPortCom3.IsOpen AndAlso serialPortCom3.BytesToRead > 0 Then Com3DataReceived(serialPortCom3, Nothing)
-                If serialPortCom4.IsOpen AndAlso serialPortCom4.BytesToRead > 0 Then Com4DataReceived(serialPortCom4, Nothing)
-                If serialPortCom5.IsOpen AndAlso serialPortCom5.BytesToRead > 0 Then Com5DataReceived(serialPortCom5, Nothing)
-                If serialPortCom6.IsOpen AndAlso serialPortCom6.BytesToRead > 0 Then Com6DataReceived(serialPortCom6, Nothing)
-                If serialPortCom7.IsOpen AndAlso serialPortCom7.BytesToRead > 0 Then Com7DataReceived(serialPortCom7, Nothing)
-                If serialPortCom8.IsOpen AndAlso serialPortCom8.BytesToRead > 0 Then Com8DataReceived(serialPortCom8, Nothing)
-            End If
+            ' Mono never raises DataReceived, so there the GPS input goes to its handler here (each
+            ' phone's timer reads its own port before it sends).
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
 
             ' Position and fix are zeroed when GPSInfo.TimeStamp is over 10 s old, which turns the
             ' display red through the Fix checks below.

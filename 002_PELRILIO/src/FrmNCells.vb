@@ -310,7 +310,7 @@ Public Class FrmNCells
     ''' </summary>
     Private Sub FrmNCells_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyValue = Keys.Back And e.Shift = False Then Form1.BringToFront()
-        If e.KeyValue = Keys.Back And e.Shift = True Then FrmMap.BringToFront()
+        If e.KeyCode = Keys.Back And e.Shift = True Then FrmMap.BringToFront()
         If e.KeyValue = Keys.Oemplus Then
             ' Plus and minus change the visible line count within 6 to 23. Only the
             ' main-keyboard keys match, not the numeric keypad. The new count is written to

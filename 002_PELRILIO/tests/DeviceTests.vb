@@ -110,7 +110,7 @@ Public Class DeviceTests
     Public Sub PhoneTwoAutoconnectsCopiesSendsFreezesAndReconnects()
         ' A port the system lists: root links the stand-in as /dev/ttyUSB91.
         Dim port As String = StartDevice("phone.py", "/dev/ttyUSB91", Scenario(
-            "vendor Sony Ericsson", "model GS64", "version R1", "battery 60", "operator 26203", "cell 0 D204 0042 25 1"))
+            "vendor Sony Ericsson", "model K750", "version R1", "battery 60", "operator 26203", "cell 0 D204 0042 25 1"))
         Quit()
         Settings.Com2Port = port
         Settings.AutoConnect = True
@@ -118,7 +118,7 @@ Public Class DeviceTests
         Assert.Equal(port, F.cmbCom2.Text)
         Assert.True(RunUntil(Function() F.lblLAC2.Text = "01234"), F.box2.Text & F.StatusLabel2.Text)
         Assert.Equal("00066", F.lblCID1_2.Text & F.lblCID2_2.Text & F.lblCID3_2.Text & F.lblCID4_2.Text & F.lblCID5_2.Text)
-        Assert.Equal("Phone 2: Sony Ericsson-GS64-GS64 (Home Network) Batt: 60%", F.box2.Text)
+        Assert.Equal("Phone 2: Sony Ericsson-K750-K750 (Home Network) Batt: 60%", F.box2.Text)
         ' A click on the cell text copies its CLF line.
         Handle(F, "lblCellInfo2_Click")
         Assert.Equal("26203;00066;01234;00000;", Clipboard.GetText().Substring(0, 24))
