@@ -46,14 +46,14 @@ Public Class FrmMap
         If e.KeyValue = Keys.Back And e.Shift = False Then
             Form1.BringToFront()
         End If
-        If e.KeyValue = Keys.Back And e.Shift = True Then
+        If e.KeyCode = Keys.Back And e.Shift = True Then
             FrmNCells.BringToFront()
         End If
         If e.KeyValue = Keys.N Then
             FrmNCells.BringToFront()
         End If
         'Download All Tiles aktuelles Ausschnitt
-        If e.KeyValue = Keys.D And e.Control = True And e.Shift = True Then
+        If e.KeyCode = Keys.D And e.Control = True And e.Shift = True Then
 
             Dim X As Integer
             Dim Y As Integer
@@ -99,7 +99,7 @@ Public Class FrmMap
 
         End If
         'Download Tiles akt. Ausschnitt Zoom+1 bis Zoom+3
-        If e.KeyValue = Keys.T And e.Control = True Then
+        If e.KeyCode = Keys.T And e.Control = True Then
             Dim LatS As PointF
             Dim LatE As PointF
 
@@ -127,7 +127,7 @@ Public Class FrmMap
             chkKnownAsGrey.Checked = Not chkKnownAsGrey.Checked
         End If
         'Center previously set Home Position
-        If e.KeyValue = Keys.H Then
+        If e.KeyCode = Keys.H Then
             ' H centres on the saved home; Ctrl+H stores the current centre as home.
             If e.Control = False Then
                 CenterMapLatLon(My.Settings.MapHomeY, My.Settings.MapHomeX)

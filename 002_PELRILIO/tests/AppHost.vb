@@ -48,6 +48,15 @@ Friend Module AppHost
         f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {If(sender, f), If(e, EventArgs.Empty)})
     End Sub
 
+    ' Calls one of a window's own private members.
+    Public Function Invoke(ByVal o As Object, ByVal member As String, ByVal ParamArray args() As Object) As Object
+        Return o.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).First(Function(m) m.Name = member AndAlso m.GetParameters().Length = args.Length).Invoke(o, args)
+    End Function
+
+    Public Function Field(Of T)(ByVal o As Object, ByVal name As String) As T
+        Return CType(o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o), T)
+    End Function
+
     ' Runs an action on the first open window that matches, once it shows (for modal dialogs).
     Public Sub WhenOpen(ByVal match As Func(Of Form, Boolean), ByVal action As Action(Of Form))
         Dim t As New Timer With {.Interval = 300}
