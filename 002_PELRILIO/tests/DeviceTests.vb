@@ -135,7 +135,7 @@ Public Class DeviceTests
         Key(F, Keys.Scroll)
         Assert.False(Form1.StatusFreeze)
         ' A silent phone is closed by the watchdog and connected again.
-        F.Com2Timeout = 2
+        F.ComDefaultTimeout = 2
         PauseDevices(True)
         Assert.True(RunUntil(Function() Not F.serialPortCom2.IsOpen))
         Assert.Equal(Color.Blue, F.lblCellInfo2.BackColor)
