@@ -14,8 +14,8 @@ Partial Public Class Form1
     Private Sub tmrCom5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom5.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom5.IsOpen Then Com5DataReceived(serialPortCom5, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom5.IsOpen AndAlso Com5Data <> "" Then Com5DataReceived(serialPortCom5, Nothing)
+        If OnMono AndAlso serialPortCom5.IsOpen Then Com5DataReceived(serialPortCom5, Nothing)
+        If OnMono AndAlso serialPortCom5.IsOpen AndAlso Com5Data <> "" Then Com5DataReceived(serialPortCom5, Nothing)
         Dim IntTmp As Integer, meas As GSMMeasClass
         Dim LogType As Integer
         Dim PhoneNr As Integer
@@ -381,8 +381,8 @@ Partial Public Class Form1
     Private Sub tmrCom6_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom6.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom6.IsOpen Then Com6DataReceived(serialPortCom6, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom6.IsOpen AndAlso Com6Data <> "" Then Com6DataReceived(serialPortCom6, Nothing)
+        If OnMono AndAlso serialPortCom6.IsOpen Then Com6DataReceived(serialPortCom6, Nothing)
+        If OnMono AndAlso serialPortCom6.IsOpen AndAlso Com6Data <> "" Then Com6DataReceived(serialPortCom6, Nothing)
         Dim IntTmp As Integer, meas As GSMMeasClass
         Dim LogType As Integer
         Dim PhoneNr As Integer
@@ -696,8 +696,8 @@ Partial Public Class Form1
     Private Sub tmrCom7_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom7.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom7.IsOpen Then Com7DataReceived(serialPortCom7, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom7.IsOpen AndAlso Com7Data <> "" Then Com7DataReceived(serialPortCom7, Nothing)
+        If OnMono AndAlso serialPortCom7.IsOpen Then Com7DataReceived(serialPortCom7, Nothing)
+        If OnMono AndAlso serialPortCom7.IsOpen AndAlso Com7Data <> "" Then Com7DataReceived(serialPortCom7, Nothing)
         Dim IntTmp As Integer, meas As GSMMeasClass
         Dim LogType As Integer
         Dim PhoneNr As Integer
@@ -1011,8 +1011,8 @@ Partial Public Class Form1
     Private Sub tmrCom8_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom8.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom8.IsOpen Then Com8DataReceived(serialPortCom8, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom8.IsOpen AndAlso Com8Data <> "" Then Com8DataReceived(serialPortCom8, Nothing)
+        If OnMono AndAlso serialPortCom8.IsOpen Then Com8DataReceived(serialPortCom8, Nothing)
+        If OnMono AndAlso serialPortCom8.IsOpen AndAlso Com8Data <> "" Then Com8DataReceived(serialPortCom8, Nothing)
         Dim IntTmp As Integer, meas As GSMMeasClass
         Dim LogType As Integer
         Dim PhoneNr As Integer

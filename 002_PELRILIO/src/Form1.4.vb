@@ -2,6 +2,11 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' True on Mono, whose SerialPort never raises DataReceived: the timers read the ports then.
+    ''' </summary>
+    Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+    ''' <summary>
     ''' First index of a filled entry of the sorted KnownCells; empty slots sort before the filled
     ''' ones. With no cell loaded it lies past the array, so the scans from KCl to KCu read nothing.
     ''' </summary>

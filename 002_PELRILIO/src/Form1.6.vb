@@ -118,7 +118,7 @@ Partial Public Class Form1
         Try
             ' Mono never raises DataReceived, so there the GPS input goes to its handler here (each
             ' phone's timer reads its own port before it sends).
-            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
+            If OnMono AndAlso serialPortGPS.IsOpen AndAlso serialPortGPS.BytesToRead > 0 Then GPSDataReceived(serialPortGPS, Nothing)
 
             ' Position and fix are zeroed when GPSInfo.TimeStamp is over 10 s old, which turns the
             ' display red through the Fix checks below.

@@ -10,8 +10,8 @@ Partial Public Class Form1
     Private Sub tmrCom2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom2.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom2.IsOpen Then Com2DataReceived(serialPortCom2, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom2.IsOpen AndAlso Com2Data <> "" Then Com2DataReceived(serialPortCom2, Nothing)
+        If OnMono AndAlso serialPortCom2.IsOpen Then Com2DataReceived(serialPortCom2, Nothing)
+        If OnMono AndAlso serialPortCom2.IsOpen AndAlso Com2Data <> "" Then Com2DataReceived(serialPortCom2, Nothing)
         'this is just to SPEED UP the update
         Dim i As Integer
         ' Fixed index for the second port into the shared Phone, MeasCurr and MeasLogged arrays,

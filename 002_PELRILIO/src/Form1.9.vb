@@ -10,8 +10,8 @@ Partial Public Class Form1
     Private Sub tmrCom3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom3.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom3.IsOpen Then Com3DataReceived(serialPortCom3, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom3.IsOpen AndAlso Com3Data <> "" Then Com3DataReceived(serialPortCom3, Nothing)
+        If OnMono AndAlso serialPortCom3.IsOpen Then Com3DataReceived(serialPortCom3, Nothing)
+        If OnMono AndAlso serialPortCom3.IsOpen AndAlso Com3Data <> "" Then Com3DataReceived(serialPortCom3, Nothing)
         ' V1.2.0.49: Com port changes 
         Dim PhoneID As Integer = 3
 
@@ -399,8 +399,8 @@ Partial Public Class Form1
     Private Sub tmrCom4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom4.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom4.IsOpen Then Com4DataReceived(serialPortCom4, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom4.IsOpen AndAlso Com4Data <> "" Then Com4DataReceived(serialPortCom4, Nothing)
+        If OnMono AndAlso serialPortCom4.IsOpen Then Com4DataReceived(serialPortCom4, Nothing)
+        If OnMono AndAlso serialPortCom4.IsOpen AndAlso Com4Data <> "" Then Com4DataReceived(serialPortCom4, Nothing)
 
         ' V1.2.0.49: Com port changes 
         Dim PhoneID As Integer = 4

@@ -8,8 +8,8 @@ Partial Public Class Form1
     Private Sub tmrCom1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCom1.Tick
         ' On Mono (no DataReceived) this phone's replies are read before its next command goes out;
         ' a second read takes the rest of a report that the first one left pending.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom1.IsOpen Then Com1DataReceived(serialPortCom1, Nothing)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso serialPortCom1.IsOpen AndAlso Com1Data <> "" Then Com1DataReceived(serialPortCom1, Nothing)
+        If OnMono AndAlso serialPortCom1.IsOpen Then Com1DataReceived(serialPortCom1, Nothing)
+        If OnMono AndAlso serialPortCom1.IsOpen AndAlso Com1Data <> "" Then Com1DataReceived(serialPortCom1, Nothing)
         Dim cIdx As Integer = 1
         If Phone(cIdx) Is Nothing Then Exit Sub
         ' Lets pending window messages run first, so this tick can see state they changed.
