@@ -37,6 +37,10 @@ Friend Module AppHost
             f.Close()
         Next
         Application.DoEvents()
+        ' The windows' many fonts are finalized now, not at the runner's exit, where Mono's GDI+
+        ' may already be shut down and abort the process.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     Public Sub Key(ByVal f As Form, ByVal k As Keys)

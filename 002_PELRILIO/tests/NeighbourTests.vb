@@ -74,9 +74,11 @@ Public Class NeighbourTests
         Choose(F.cmbCom1, Phone(1, "vendor SIEMENS", "model MC35i", "version 1", "operator 26202", "cell 0 04D2 3039 20 1 347521 554203",
                                  "cell 20 04D2 3039 21 1 347521 554203", "cell 30 04D2 3039 20 1 347521 554203", "cell 40 04D2 3039 21 1 347521 554203",
                                  "cell 50 04D2 3039 20 1 347521 554203", "cell 60 04D2 3039 21 1 347521 554203"))
-        F.btnConnectCom1.PerformClick()
+        ' On before Connect, so the setup commands switch the broadcast on (the timers repeat it
+        ' only in the seconds 0-1, 20-21 and 40-41, which a poll round can pass over).
         F.LogCellBroadcastMenu.PerformClick()
         Assert.True(Settings.LogCellBroadcast AndAlso F.LogCellBroadcastMenu.Checked)
+        F.btnConnectCom1.PerformClick()
         Assert.True(RunUntil(Function() F.CBCells(0) IsNot Nothing, 40))
         Assert.Equal("347521554203", Form1.MeasCurr(1).CBM)
         Dim cell As CLFClassVal = F.CBCells(0)
