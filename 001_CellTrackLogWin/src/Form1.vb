@@ -27,11 +27,11 @@ Public Class Form1
     Private Sub Label1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblDateiNameIn.DragEnter
 
         'ondragenter, check the data type
-        lblDateiNameIn.Text = e.Data.GetData(Me.Name, True).ToString
 
         Dim a As Object
 
         If e.Data.GetDataPresent(GetType(System.String)) Then
+            e.Effect = DragDropEffects.Copy
             a = e.Data.GetData(GetType(System.String))
             lblDateiNameIn.Text = a.ToString
             'If data type is compatible with the CONTROL Label.            
