@@ -3,8 +3,9 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' True on Mono, whose SerialPort never raises DataReceived: the timers read the ports then.
+    ''' Its menus and settings differ too (PinMenu1_Click, My.MySettings).
     ''' </summary>
-    Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    Friend Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     ''' <summary>
     ''' First index of a filled entry of the sorted KnownCells; empty slots sort before the filled

@@ -128,14 +128,22 @@ Public Class StartTests
 
     <Fact>
     Public Sub ClosingSavesTheSettingsForTheNextStart()
+        ' Settings that were never saved: the first start.
+        For Each config As FileInfo In Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)).GetFiles("user.config", SearchOption.AllDirectories)
+            If config.FullName.Contains("PELRILIO.Tests_") Then config.Delete()
+        Next
+        Settings.Reload()
         Dim f As Form1 = StartWithFiles()
         f.Map1ToolStripMenuItem1.Checked = True
         f.cmbCom2.Items.Add("COMTEST")
         f.cmbCom2.Text = "COMTEST"
         f.Close()
+        ' The next start reads what the close saved, the defaults left untouched among it.
+        Settings.Reload()
         Assert.True(Settings.Map1Show)
         Assert.Equal("COMTEST", Settings.Com2Port)
         Dim again As Form1 = Start(Work, Clf & "/")
+        Assert.Equal(Tuple.Create("CLF_PELRILIO\", "h"), Tuple.Create(Settings.SaveCLFDir, Settings.MapType))
         Assert.True(again.Map1ToolStripMenuItem1.Checked)
         Assert.True(PELRILIO.My.MyProject.Forms.FrmMap.Visible)
         Settings.Map1Show = False
