@@ -159,6 +159,14 @@ Partial Public Class Form1
         Com8ToSend.Add("AT+COPS=1,2,""" & CType(sender, Label).Tag.ToString & """")
     End Sub
 
+    ''' <summary>
+    ''' Mono applies no CheckOnClick to an item with drop-down items, as PIN with its box: the click
+    ''' checks it there.
+    ''' </summary>
+    Private Sub PinMenu1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PinMenu1.Click
+        If OnMono Then PinMenu1.Checked = Not PinMenu1.Checked
+    End Sub
+
     Private Sub PinTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PinTextBox1.TextChanged
         My.Settings.Pin1 = PinTextBox1.Text
     End Sub

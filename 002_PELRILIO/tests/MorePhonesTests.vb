@@ -70,8 +70,8 @@ Public Class MorePhonesTests
         Assert.True(RunUntil(Function() F.box6.Text = "Phone 6: V-M-M (Offline) Batt: 80%"), F.box6.Text)
         Assert.Equal("0", F.lblOper6.Text)
         F.btnConnectCom6.PerformClick()
-        ' Options > PIN checked (the item opens the PIN box, so Mono's PerformClick leaves the check).
-        F.PinMenu1.Checked = True
+        ' Options > PIN clicked: it opens the PIN box and is checked.
+        F.PinMenu1.PerformClick()
         F.btnConnectCom6.PerformClick()
         Assert.True(RunUntil(Function() F.lblOper6.Text = "26201" AndAlso Form1.Phone(6).RegStr = "Home Network"), F.box6.Text)
     End Sub
