@@ -854,7 +854,7 @@ Partial Class Form1
         Me.TableLayoutPanel13.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 75.0!))
         Me.TableLayoutPanel13.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel13.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel13.Controls.Add(Me.cmdNetSel3Com2, 0, 1)
+        Me.TableLayoutPanel13.Controls.Add(Me.cmdNetSel3Com2, 1, 1)
         Me.TableLayoutPanel13.Controls.Add(Me.cmdNetSel2Com2, 2, 0)
         Me.TableLayoutPanel13.Controls.Add(Me.cmdNetSel1Com2, 1, 0)
         Me.TableLayoutPanel13.Controls.Add(Me.btnConnectCom2, 0, 1)
