@@ -6,6 +6,13 @@ Imports System.Diagnostics
 Friend Module AppHost
     Public Settings As PELRILIO.My.MySettings = PELRILIO.My.MySettings.Default
 
+    ' Every test starts as a later start does, whatever HOME holds: the first start's Upgrade
+    ' (Form1_Load) reloads the settings and drops what the test set. Settings.Reload() with no
+    ' saved settings brings the first start back, for a test that means it.
+    Sub New()
+        Settings.CallSettingsUpgrade = False
+    End Sub
+
     Public Function NewDir() As String
         Dim d As String = Path.Combine(Path.GetTempPath(), "pel_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
