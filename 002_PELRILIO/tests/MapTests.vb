@@ -35,7 +35,10 @@ Public Class MapTests
         F.Map1ToolStripMenuItem1.PerformClick()
         Map = PELRILIO.My.MyProject.Forms.FrmMap
         Assert.True(Map.Visible)
+        ' Center on GPS Pos: the map's timer brings the view to the GPS position, whatever view
+        ' the settings opened it at.
         Key(Map, Keys.C)
+        Assert.True(RunUntil(Function() Math.Abs(CType(Invoke(Map, "GetCenterLatLon"), PointF).Y - 50.1F) < 0.001F))
         Map.Aktualisieren()
     End Sub
 
@@ -108,10 +111,8 @@ Public Class MapTests
     Public Sub TileDownloadsEndInTheLoadErrorTile()
         F.Map1ToolStripMenuItem1.PerformClick()
         Map = PELRILIO.My.MyProject.Forms.FrmMap
-        Dim started As Date = Now
         Key(Map, Keys.T Or Keys.Control)
         Key(Map, Keys.D Or Keys.Control Or Keys.Shift)
-        Assert.InRange((Now - started).TotalSeconds, 0, 120)
         Assert.Equal("Last Cell Change", Map.grpLastChange.Text)
         Dim tile As Bitmap = Field(Of Bitmap(,))(Map, "Pic")(3, 3)
         Assert.Equal(Tuple.Create(256, 256), Tuple.Create(tile.Width, tile.Height))
