@@ -53,14 +53,14 @@ Public Class CTLClass1
             If SectPos < 1 Or SectPos > 5 Then
                 SectPos = 5
             End If
-            Me.myCID = CInt(Value)
             Try
-                ' Text that cannot be parsed becomes 00000, so the digit lookup below still finds
-                ' five characters.
+                ' Text that cannot be parsed becomes 00000 (id 0), so the digit lookup below still
+                ' finds five characters.
                 Value = Microsoft.VisualBasic.Format(Integer.Parse(Value), "00000")
             Catch ex As Exception
                 Value = "00000"
             End Try
+            Me.myCID = CInt(Value)
             ' This sector is not clamped to 1 to 3. With "12345" and position 3, the sector is 3
             ' and the cell is 12x45.
             Me.mySector = CInt(Value.Substring(SectPos - 1, 1))

@@ -179,53 +179,59 @@ Public Class Form1
             ' progress.
             lblStatus.Refresh()
 
-            ' If this file is missing or a line fails to parse, loading stops without a message
-            ' and the run goes on with the cells read so far.
+            ' If this file is missing, the run goes on without known cells; a line that fails to
+            ' parse is skipped, and the array grows as the file needs.
             Dim DateiZellen As New StreamReader(DateiNameZellen)
             Dim strl3 As String
             Dim strs() As String
             Do While DateiZellen.EndOfStream = False
                 strl3 = DateiZellen.ReadLine()
-                If strl3.Contains(";") Then
-                    strs = strl3.Split(";")
-                    ' Only lines that split into exactly nine fields are used; fields 6 and 8 are
-                    ' not read.
-                    If UBound(strs) = 8 Then
-                        BekZellen(n) = New CTLClass1
-                        BekZellen(n).Carrier = CInt(strs(0))
-                        BekZellen(n).CID = strs(1)
-                        BekZellen(n).LAC = CInt(strs(2))
-                        BekZellen(n).RNC = CInt(strs(3))
-                        ' Hemisphere letters become signs: N and E are dropped, S and W give a
-                        ' leading minus, then spaces are removed, e.g. "S 33.9" becomes "-33.9".
-                        If strs(4).Contains("N") Then
-                            strs(4) = Replace(strs(4), "N", "")
-                            strs(4) = Replace(strs(4), " ", "")
-                        End If
-                        If strs(4).Contains("S") Then
-                            strs(4) = "-" & Replace(strs(4), "S", "")
-                            strs(4) = Replace(strs(4), " ", "")
-                        End If
-                        If strs(5).Contains("E") Then
-                            strs(5) = Replace(strs(5), "E", "")
-                            strs(5) = Replace(strs(5), " ", "")
-                        End If
-                        If strs(5).Contains("W") Then
-                            strs(5) = "-" & Replace(strs(5), "W", "")
-                            strs(5) = Replace(strs(5), " ", "")
-                        End If
+                Try
+                    If strl3.Contains(";") Then
+                        strs = strl3.Split(";")
+                        ' Only lines that split into exactly nine fields are used; fields 6 and 8 are
+                        ' not read.
+                        If UBound(strs) = 8 Then
+                            If n > UBound(BekZellen) Then ReDim Preserve BekZellen(2 * n)
+                            BekZellen(n) = New CTLClass1
+                            BekZellen(n).Carrier = CInt(strs(0))
+                            BekZellen(n).CID = strs(1)
+                            BekZellen(n).LAC = CInt(strs(2))
+                            BekZellen(n).RNC = CInt(strs(3))
+                            ' Hemisphere letters become signs: N and E are dropped, S and W give a
+                            ' leading minus, then spaces are removed, e.g. "S 33.9" becomes "-33.9".
+                            If strs(4).Contains("N") Then
+                                strs(4) = Replace(strs(4), "N", "")
+                                strs(4) = Replace(strs(4), " ", "")
+                            End If
+                            If strs(4).Contains("S") Then
+                                strs(4) = "-" & Replace(strs(4), "S", "")
+                                strs(4) = Replace(strs(4), " ", "")
+                            End If
+                            If strs(5).Contains("E") Then
+                                strs(5) = Replace(strs(5), "E", "")
+                                strs(5) = Replace(strs(5), " ", "")
+                            End If
+                            If strs(5).Contains("W") Then
+                                strs(5) = "-" & Replace(strs(5), "W", "")
+                                strs(5) = Replace(strs(5), " ", "")
+                            End If
 
-                        ' Parsed with en-US so a dot decimal point works whatever the system
-                        ' locale is.
-                        BekZellen(n).CoordN = Convert.ToSingle(strs(4), New CultureInfo("en-US"))
-                        BekZellen(n).CoordE = Convert.ToSingle(strs(5), New CultureInfo("en-US"))
-                        BekZellen(n).Name = strs(7)
+                            ' Parsed with en-US so a dot decimal point works whatever the system
+                            ' locale is.
+                            BekZellen(n).CoordN = Convert.ToSingle(strs(4), New CultureInfo("en-US"))
+                            BekZellen(n).CoordE = Convert.ToSingle(strs(5), New CultureInfo("en-US"))
+                            BekZellen(n).Name = strs(7)
 
-                        n += 1
+                            n += 1
 
 
+                        End If
                     End If
-                End If
+                Catch ex As Exception
+                    ' A line that fails to parse is skipped.
+                    BekZellen(n) = Nothing
+                End Try
 
 
             Loop
@@ -242,8 +248,8 @@ Public Class Form1
         ' Logfile einlesen
         lblStatus.Text = "Loading Logfile..."
         lblStatus.Refresh()
-        ' Any exception while reading ends the loop; the readings already stored are still sorted
-        ' and written.
+        ' A line that fails to parse is skipped; a file that cannot be read leaves the readings
+        ' already stored, which are still sorted and written.
         Try
             'Log einlesen
             Dim DateiLogFile As New StreamReader(DateiNameIN)
@@ -253,87 +259,91 @@ Public Class Form1
 
             Do While DateiLogFile.EndOfStream = False
                 strl = DateiLogFile.ReadLine()
-
-                ' A line with a tab at index 8 and no "/" in its first 8 characters is cut to its
-                ' first half when it has more than 17 fields and an even length.
-                If strl.Substring(8, 1) = vbTab AndAlso strl.Substring(0, 8).Contains("/") = False Then
-                    Dim FieldCount As String() = strl.Split(vbTab)
-                    ' Len / 2 equals Len \ 2 only for an even length.
-                    If UBound(FieldCount) > 16 And Len(strl) / 2 = Len(strl) \ 2 Then
-                        strl = strl.Substring(0, Len(strl) \ 2)
+                Try
+                    ' A line with a tab at index 8 and no "/" in its first 8 characters is cut to its
+                    ' first half when it has more than 17 fields and an even length.
+                    If strl.Substring(8, 1) = vbTab AndAlso strl.Substring(0, 8).Contains("/") = False Then
+                        Dim FieldCount As String() = strl.Split(vbTab)
+                        ' Len / 2 equals Len \ 2 only for an even length.
+                        If UBound(FieldCount) > 16 And Len(strl) / 2 = Len(strl) \ 2 Then
+                            strl = strl.Substring(0, Len(strl) \ 2)
+                        End If
+                        '16 10 87 1 2602 12 73 4256 48 10
                     End If
-                    '16 10 87 1 2602 12 73 4256 48 10
-                End If
 
-                If strl.Contains(vbTab) Then
+                    If strl.Contains(vbTab) Then
 
-                    strs = strl.Split(vbTab)
+                        strs = strl.Split(vbTab)
 
-                    ' Rows whose latitude field (index 8) reads 0 are dropped.
-                    If UBound(strs) > 12 And strl.Substring(8, 1) = vbTab Then
-                        If Not Convert.ToSingle(strs(8), New CultureInfo("en-US")) = 0 Then
-                            AktCell(i) = New CTLClass1
-                            ' Both fields are strings, so + joins them, e.g. "262" + "02" gives
-                            ' 26202.
-                            AktCell(i).Carrier = CInt(strs(5) + strs(6))
-                            ' The last carrier above 10 wins and decides which cells are written
-                            ' out.
-                            If AktCell(i).Carrier > 10 Then Netz = AktCell(i).Carrier
+                        ' Rows whose latitude field (index 8) reads 0 are dropped.
+                        If UBound(strs) > 12 And strl.Substring(8, 1) = vbTab Then
+                            If Not Convert.ToSingle(strs(8), New CultureInfo("en-US")) = 0 Then
+                                AktCell(i) = New CTLClass1
+                                ' Both fields are strings, so + joins them, e.g. "262" + "02" gives
+                                ' 26202.
+                                AktCell(i).Carrier = CInt(strs(5) + strs(6))
+                                ' The last carrier above 10 wins and decides which cells are written
+                                ' out.
+                                If AktCell(i).Carrier > 10 Then Netz = AktCell(i).Carrier
 
-                            AktCell(i).CID(, SegPos) = strs(2)
-                            AktCell(i).CoordE = Convert.ToSingle(strs(9), New CultureInfo("en-US"))
-                            AktCell(i).CoordN = Convert.ToSingle(strs(8), New CultureInfo("en-US"))
-                            AktCell(i).LAC = CInt(strs(3))
-                            If Not strs(13).Contains("no info") Then AktCell(i).Name = strs(13)
-                            AktCell(i).RNC = CInt(strs(4))
-                            AktCell(i).SigQual = CInt(strs(10).Replace("%", ""))
-                            AktCell(i).SigLvl = CInt(strs(11)) * -1
+                                AktCell(i).CID(, SegPos) = strs(2)
+                                AktCell(i).CoordE = Convert.ToSingle(strs(9), New CultureInfo("en-US"))
+                                AktCell(i).CoordN = Convert.ToSingle(strs(8), New CultureInfo("en-US"))
+                                AktCell(i).LAC = CInt(strs(3))
+                                If Not strs(13).Contains("no info") Then AktCell(i).Name = strs(13)
+                                AktCell(i).RNC = CInt(strs(4))
+                                AktCell(i).SigQual = CInt(strs(10).Replace("%", ""))
+                                AktCell(i).SigLvl = CInt(strs(11)) * -1
 
-                            If IgnoreKnown = True Then
-                                ' Stepping back before the increment below lets the next reading
-                                ' overwrite a known cell.
-                                If AktCell(i).CellPosN(AktCell(i).CID, AktCell(i).LAC, AktCell(i).Carrier, BekZellen) > 0 Then i -= 1
+                                If IgnoreKnown = True Then
+                                    ' Stepping back before the increment below lets the next reading
+                                    ' overwrite a known cell.
+                                    If AktCell(i).CellPosN(AktCell(i).CID, AktCell(i).LAC, AktCell(i).Carrier, BekZellen) <> 0 Then i -= 1
+                                End If
+
+                                i += 1
+                                ' Once the 150001 slots are full, the last slot is reused, so later
+                                ' readings overwrite it.
+                                If i > UBound(AktCell) Then i = UBound(AktCell)
+
                             End If
+                        End If
+                        ' Second log format: exactly 13 fields with "/" at index 4, a minus in the
+                        ' level field, a decimal point in the longitude field and a positive field 5.
+                        If UBound(strs) = 12 And strl.Substring(4, 1) = "/" Then
+                            If strs(8).Contains("-") AndAlso strs(9).Contains(".") AndAlso Val(strs(5)) > 0 Then
+                                AktCell(i) = New CTLClass1
+                                ' A "0" is put between the two parts, e.g. "262" & "0" & "2" gives
+                                ' 26202.
+                                AktCell(i).Carrier = Integer.Parse(strs(5) & "0" & strs(6))
+                                If AktCell(i).Carrier > 10 Then Netz = AktCell(i).Carrier
+                                AktCell(i).CID(, SegPos) = strs(2)
+                                AktCell(i).CoordE = Convert.ToSingle(strs(9), New CultureInfo("en-US"))
+                                AktCell(i).CoordN = Convert.ToSingle(strs(10), New CultureInfo("en-US"))
+                                AktCell(i).LAC = CInt(strs(4))
 
-                            i += 1
-                            ' Once the 150001 slots are full, the last slot is reused, so later
-                            ' readings overwrite it.
-                            If i > UBound(AktCell) Then i = UBound(AktCell)
+                                Try
+                                    ' An empty or non-numeric RNC field gives 0.
+                                    AktCell(i).RNC = CInt(strs(7))
+                                Catch ex As Exception
+                                    AktCell(i).RNC = 0
+                                End Try
 
+                                ' This format gives no quality value, so every reading gets full
+                                ' opacity.
+                                AktCell(i).SigQual = 100
+                                ' The field holds a negative level, e.g. "-85" is stored as 85.
+                                AktCell(i).SigLvl = CInt(strs(8)) * -1
+
+                                i += 1
+                                If i > UBound(AktCell) Then i = UBound(AktCell)
+                            End If
                         End If
                     End If
-                    ' Second log format: exactly 13 fields with "/" at index 4, a minus in the
-                    ' level field, a decimal point in the longitude field and a positive field 5.
-                    If UBound(strs) = 12 And strl.Substring(4, 1) = "/" Then
-                        If strs(8).Contains("-") AndAlso strs(9).Contains(".") AndAlso Val(strs(5)) > 0 Then
-                            AktCell(i) = New CTLClass1
-                            ' A "0" is put between the two parts, e.g. "262" & "0" & "2" gives
-                            ' 26202.
-                            AktCell(i).Carrier = Integer.Parse(strs(5) & "0" & strs(6))
-                            If AktCell(i).Carrier > 10 Then Netz = AktCell(i).Carrier
-                            AktCell(i).CID(, SegPos) = strs(2)
-                            AktCell(i).CoordE = Convert.ToSingle(strs(9), New CultureInfo("en-US"))
-                            AktCell(i).CoordN = Convert.ToSingle(strs(10), New CultureInfo("en-US"))
-                            AktCell(i).LAC = CInt(strs(4))
-
-                            Try
-                                ' An empty or non-numeric RNC field gives 0.
-                                AktCell(i).RNC = CInt(strs(7))
-                            Catch ex As Exception
-                                AktCell(i).RNC = 0
-                            End Try
-
-                            ' This format gives no quality value, so every reading gets full
-                            ' opacity.
-                            AktCell(i).SigQual = 100
-                            ' The field holds a negative level, e.g. "-85" is stored as 85.
-                            AktCell(i).SigLvl = CInt(strs(8)) * -1
-
-                            i += 1
-                            If i > UBound(AktCell) Then i = UBound(AktCell)
-                        End If
-                    End If
-                End If
+                Catch ex As Exception
+                    ' A line that fails to parse is skipped, with its half-filled reading.
+                    AktCell(i) = Nothing
+                End Try
 
             Loop
             ' i was left one past the last stored index.
@@ -354,7 +364,7 @@ Public Class Form1
         ' below, so their position after sorting does not matter.
         Array.Sort(AktCell)
 
-        Dim LastCID As String = ""
+        Dim LastCID As String = "/"
         Dim DateiKML As New StreamWriter(DateiNameOut)
         Dim IsKnown As String
 
@@ -369,13 +379,13 @@ Public Class Form1
         Dim Lc As Single = 0
         For z = LBound(AktCell) To UBound(AktCell)
             If AktCell(z) IsNot Nothing Then
-                ' LastCID collects "LAC:Cell/" keys so each cell is written once, e.g. LAC 123 and
-                ' cell 4567 give "0123:4567/".
-                If AktCell(z).Carrier = Netz AndAlso (LastCID.Contains(AktCell(z).LAC.ToString("0000") & ":" & AktCell(z).Cell) = False) Then
+                ' LastCID collects "LAC:Cell/" keys after a leading "/" so each cell is written once,
+                ' e.g. LAC 123 and cell 4567 give "/0123:4567/"; a key is only found whole.
+                If AktCell(z).Carrier = Netz AndAlso (LastCID.Contains("/" & AktCell(z).LAC.ToString("0000") & ":" & AktCell(z).Cell & "/") = False) Then
                     LastCID &= AktCell(z).LAC.ToString("0000") & ":" & AktCell(z).Cell & "/"
                     ' Column is the sector (0 to 9), row is the count within that sector, up to
-                    ' 8001 readings each.
-                    Dim AnzZelle(8000, 9) As Integer
+                    ' every reading read (i + 1 covers the last slot reused when the array is full).
+                    Dim AnzZelle(i + 1, 9) As Integer
                     Dim AnzSect(9) As Integer
                     Dim Farbe(9) As String
                     Dim Gesamt As Int64 = 0
@@ -433,10 +443,10 @@ Public Class Form1
                         Lc = AktCell(z).CellPosN(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)
 
                         ' Known cells are left out when IgnoreKnown is set.
-                        If Lc > 0 And IgnoreKnown = True Then
+                        If Lc <> 0 And IgnoreKnown = True Then
                         Else
 
-                            If Lc > 0 Then
+                            If Lc <> 0 Then
                                 IsKnown = "*"
                             Else
                                 IsKnown = " "
@@ -445,13 +455,13 @@ Public Class Form1
                             lblLog.Refresh()
                             ' Name shows sectors/total and the share of sectors 1 to 3, e.g. 20,
                             ' 10 and 10 of 40 readings give "(3/40: 50/25/25%)".
-                            DateiKML.WriteLine("<Folder><name>" & AktCell(z).Cell.ToString & ":" & AktCell(z).LAC.ToString & "(" & Sect.ToString & "/" & Convert.ToString(Gesamt) & ": " & Convert.ToString(CInt(100 * AnzSect(1) / Gesamt)) & "/" & CInt(100 * AnzSect(2) / Gesamt).ToString & "/" & CInt(100 * AnzSect(3) / Gesamt).ToString & "%)" & IsKnown & AktCell(z).CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen) & "</name>")
+                            DateiKML.WriteLine("<Folder><name>" & AktCell(z).Cell.ToString & ":" & AktCell(z).LAC.ToString & "(" & Sect.ToString & "/" & Convert.ToString(Gesamt) & ": " & Convert.ToString(CInt(100 * AnzSect(1) / Gesamt)) & "/" & CInt(100 * AnzSect(2) / Gesamt).ToString & "/" & CInt(100 * AnzSect(3) / Gesamt).ToString & "%)" & IsKnown & Security.SecurityElement.Escape(AktCell(z).CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)) & "</name>")
                             AusgabeZellen += 1
 
-                            If Lc > 0 Then
+                            If Lc <> 0 Then
 
                                 Dim lo As Single = AktCell(z).CellPosE(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)
-                                DateiKML.WriteLine("<Placemark><Style><IconStyle><color>FFFFFFFF</color><scale>1.5</scale><Icon><href>http://maps.google.com/mapfiles/kml/shapes/polygon.png</href></Icon></IconStyle></Style><name>" & AktCell(z).CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen) & "</name>")
+                                DateiKML.WriteLine("<Placemark><Style><IconStyle><color>FFFFFFFF</color><scale>1.5</scale><Icon><href>http://maps.google.com/mapfiles/kml/shapes/polygon.png</href></Icon></IconStyle></Style><name>" & Security.SecurityElement.Escape(AktCell(z).CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)) & "</name>")
                                 ' KML expects longitude first, then latitude.
                                 DateiKML.WriteLine("<Point><coordinates>" & lo.ToString(New CultureInfo("en-US")) & "," & Lc.ToString(New CultureInfo("en-US")) & "</coordinates></Point></Placemark>")
                                 gekannt += 1

@@ -21,6 +21,8 @@ Public Class CTLClass1Tests
         Assert.Equal(Tuple.Create("0045x", 6), Tuple.Create(c.Cell, c.Sector))
         c.CID(, 1) = "98765"
         Assert.Equal(Tuple.Create("x8765", 9), Tuple.Create(c.Cell, c.Sector))
+        c.CID(, 5) = "abc"
+        Assert.Equal(Tuple.Create(0, "0000x", 0), Tuple.Create(c.CID, c.Cell, c.Sector))
     End Sub
 
     <Fact>

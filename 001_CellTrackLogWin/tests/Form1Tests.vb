@@ -49,7 +49,7 @@ Public Class Form1Tests
         Return p
     End Function
 
-    Private Const KnownClf As String = "26202;12341;1234;0;N 50.5;E 8.25;-1;Hill Site;0"
+    Private Const KnownClf As String = "26202;12341;1234;0;N 50.5;E 8.25;-1;Hill & Site;0"
 
     <Fact>
     Public Sub LogfilePicksTheLogAndNamesTheKml()
@@ -142,8 +142,8 @@ Public Class Form1Tests
             CellTrack("88881", "4321", "02", "50.600000", 100, -50))
         Dim kml As String = Generate(log, "1", False)
         Assert.Equal("Done! (Vodafone D2)", Ctl(Of Label)(Form, "lblStatus").Text)
-        Assert.Contains("<Folder><name>1234x:1234(2/3: 33/67/0%)*Hill Site</name>", kml)
-        Assert.Contains("<name>Hill Site</name>", kml)
+        Assert.Contains("<Folder><name>1234x:1234(2/3: 33/67/0%)*Hill &amp; Site</name>", kml)
+        Assert.Contains("<name>Hill &amp; Site</name>", kml)
         Assert.Contains("<Point><coordinates>8.25,50.5</coordinates></Point></Placemark>", kml)
         Assert.Contains("<Folder><name>Sect2(2)</name>", kml)
         Assert.Contains("<color>8000ff00</color><scale>2</scale>", kml)
@@ -160,6 +160,16 @@ Public Class Form1Tests
         Assert.Contains("<Folder><name>1234x:1234(1/2: 0/100/0%) </name>", kml)
         Assert.DoesNotContain("Hill Site", kml)
         Assert.Contains("<Folder><name>7777x:4321(1/1: 100/0/0%) </name>", kml)
+
+        ' Blank, short and unreadable lines are skipped; a key inside an earlier one is its own cell.
+        kml = Generate(Write("more.log",
+            CellTrack("56781", "11234", "02", "50.1", 100, -50), CellTrack("56781", "11234", "02", "50.1", 100, -50), "", "short",
+            CellTrack("99991", "zz", "02", "50.1", 100, -50), CellTrack("56782", "1234", "02", "50.1", 100, -50), CellTrack("56782", "1234", "02", "50.1", 100, -50)), "1", False)
+        Assert.Contains("<Folder><name>5678x:11234(1/2: 100/0/0%) </name>", kml)
+        Assert.Contains("<Folder><name>5678x:1234(1/2: 0/100/0%) </name>", kml)
+        ' A sector may hold more than 8001 readings.
+        kml = Generate(Write("long.log", Enumerable.Repeat(CellTrack("12342", "1234", "02", "50.1", 100, -50), 8002).ToArray()), "1", False)
+        Assert.Contains("<Folder><name>Sect2(8002)</name>", kml)
     End Sub
 
     <Fact>
