@@ -326,9 +326,9 @@ Public Class GISClass
     End Function
     Public Shared Function Entfernung(ByVal B1 As Single, ByVal L1 As Single, ByVal B2 As Single, ByVal L2 As Single) As Single
         ' Spherical law of cosines, with degrees converted to radians; the result is in the unit
-        ' of the constant. Math.Acos gives NaN when rounding pushes its argument past 1, which can
-        ' happen for identical or very close points.
-        Entfernung = CSng(6366707.019493707# * Math.Acos(Math.Sin(B1 * Math.PI / 180) * Math.Sin(B2 * Math.PI / 180) + Math.Cos(B1 * Math.PI / 180) * Math.Cos(B2 * Math.PI / 180) * Math.Cos((L2 - L1) * Math.PI / 180)))
+        ' of the constant. ArcCos takes an argument that rounding pushed past 1, as for identical
+        ' or very close points, as 0.
+        Entfernung = CSng(6366707.019493707# * ArcCos(Math.Sin(B1 * Math.PI / 180) * Math.Sin(B2 * Math.PI / 180) + Math.Cos(B1 * Math.PI / 180) * Math.Cos(B2 * Math.PI / 180) * Math.Cos((L2 - L1) * Math.PI / 180)))
     End Function
 End Class
 

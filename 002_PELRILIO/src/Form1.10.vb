@@ -59,8 +59,13 @@ Partial Public Class Form1
                 ' it does not start with "AT", so such entries are dropped unsent.
                 CmdToSend = Com5ToSend(1).ToString
                 If (CmdToSend.StartsWith("AT")) Then
-                    serialPortCom5.Write(CmdToSend & "" & Chr(13) & Chr(10))
-                    Com5Last = CmdToSend
+                    Try
+                        serialPortCom5.Write(CmdToSend & "" & Chr(13) & Chr(10))
+                        Com5Last = CmdToSend
+                    Catch expErrSer As Exception
+                        Me.StatusLabel2.Text = "TC5:" & expErrSer.Message
+                        Me.StatusLabel2.BackColor = Color.Red
+                    End Try
                 End If
                 Com5ToSend.Remove(1)
             Else
@@ -366,9 +371,9 @@ Partial Public Class Form1
             End If
         End If
 
-        ' Collection indexes start at 1. Walking Count-1 down to 1 puts the newest entry at the
-        ' bottom and leaves out the entry at index Count.
-        For IntTmp = Com5History.Count - 1 To 1 Step -1
+        ' Collection indexes start at 1. Walking Count down to 2 lists the earlier cells, oldest
+        ' first, and leaves out the current cell at index 1.
+        For IntTmp = Com5History.Count To 2 Step -1
             meas = Com5History(IntTmp)
             Me.lblCellInfo5.Text = Me.lblCellInfo5.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
         Next
@@ -415,8 +420,13 @@ Partial Public Class Form1
                 ' Item 1 is the oldest entry. Entries not starting with "AT" are dropped unsent.
                 CmdToSend = Com6ToSend(1).ToString
                 If (CmdToSend.StartsWith("AT")) Then
-                    serialPortCom6.Write(CmdToSend & "" & Chr(13) & Chr(10))
-                    Com6Last = CmdToSend
+                    Try
+                        serialPortCom6.Write(CmdToSend & "" & Chr(13) & Chr(10))
+                        Com6Last = CmdToSend
+                    Catch expErrSer As Exception
+                        Me.StatusLabel2.Text = "TC6:" & expErrSer.Message
+                        Me.StatusLabel2.BackColor = Color.Red
+                    End Try
                 End If
                 Com6ToSend.Remove(1)
             Else
@@ -681,9 +691,8 @@ Partial Public Class Form1
         End If
 
 
-        ' Walks Count-1 down to 1, so the newest entry ends at the bottom and the entry at index
-        ' Count is not shown.
-        For IntTmp = Com6History.Count - 1 To 1 Step -1
+        ' Walks Count down to 2, so the earlier cells show oldest first, without the current cell.
+        For IntTmp = Com6History.Count To 2 Step -1
             meas = Com6History(IntTmp)
             Me.lblCellInfo6.Text = Me.lblCellInfo6.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
 
@@ -730,8 +739,13 @@ Partial Public Class Form1
                 ' Item 1 is the oldest entry. Entries not starting with "AT" are dropped unsent.
                 CmdToSend = Com7ToSend(1).ToString
                 If (CmdToSend.StartsWith("AT")) Then
-                    serialPortCom7.Write(CmdToSend & "" & Chr(13) & Chr(10))
-                    Com7Last = CmdToSend
+                    Try
+                        serialPortCom7.Write(CmdToSend & "" & Chr(13) & Chr(10))
+                        Com7Last = CmdToSend
+                    Catch expErrSer As Exception
+                        Me.StatusLabel2.Text = "TC7:" & expErrSer.Message
+                        Me.StatusLabel2.BackColor = Color.Red
+                    End Try
                 End If
                 Com7ToSend.Remove(1)
             Else
@@ -996,9 +1010,8 @@ Partial Public Class Form1
         End If
 
 
-        ' Walks Count-1 down to 1, so the newest entry ends at the bottom and the entry at index
-        ' Count is not shown.
-        For IntTmp = Com7History.Count - 1 To 1 Step -1
+        ' Walks Count down to 2, so the earlier cells show oldest first, without the current cell.
+        For IntTmp = Com7History.Count To 2 Step -1
             meas = Com7History(IntTmp)
             Me.lblCellInfo7.Text = Me.lblCellInfo7.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
 
@@ -1045,8 +1058,13 @@ Partial Public Class Form1
                 ' Item 1 is the oldest entry. Entries not starting with "AT" are dropped unsent.
                 CmdToSend = Com8ToSend(1).ToString
                 If (CmdToSend.StartsWith("AT")) Then
-                    serialPortCom8.Write(CmdToSend & "" & Chr(13) & Chr(10))
-                    Com8Last = CmdToSend
+                    Try
+                        serialPortCom8.Write(CmdToSend & "" & Chr(13) & Chr(10))
+                        Com8Last = CmdToSend
+                    Catch expErrSer As Exception
+                        Me.StatusLabel2.Text = "TC8:" & expErrSer.Message
+                        Me.StatusLabel2.BackColor = Color.Red
+                    End Try
                 End If
                 Com8ToSend.Remove(1)
             Else
@@ -1311,9 +1329,8 @@ Partial Public Class Form1
         End If
 
 
-        ' Walks Count-1 down to 1, so the newest entry ends at the bottom and the entry at index
-        ' Count is not shown.
-        For IntTmp = Com8History.Count - 1 To 1 Step -1
+        ' Walks Count down to 2, so the earlier cells show oldest first, without the current cell.
+        For IntTmp = Com8History.Count To 2 Step -1
             meas = Com8History(IntTmp)
             Me.lblCellInfo8.Text = Me.lblCellInfo8.Text & vbCrLf & meas.CID.ToString("00000") & ":" & meas.LAC.ToString
 

@@ -400,7 +400,7 @@ Partial Public Class Form1
                     For i1 = LBound(tempArray) To UBound(tempArray)
                         If Len(tempArray(i1)) > 18 AndAlso tempArray(i1).Substring(3, 1) = "," Then
                             Dim s2 As String() = Split(tempArray(i1), ",")
-                            If (UBound(s2) > 3 AndAlso s2(0).Length > 0 AndAlso Val(s2(0)) > 0) Then
+                            If (UBound(s2) > 5 AndAlso s2(0).Length > 0 AndAlso Val(s2(0)) > 0) Then
                                 Dim NC As New GSMMeasClass
 
                                 ' The carrier is MCC followed by MNC with the padding "f" removed:

@@ -35,6 +35,7 @@ Partial Public Class Form1
         ' A negative percentage fills the bar red and draws no text.
         If Percentage < 0 Then
             Graph.FillRectangle(Brushes.Red, 0, 0, PB1.Width, PB1.Height)
+            Graph.Dispose()
             Exit Sub
         End If
         Graph.Clear(PB1.BackColor)
@@ -103,9 +104,10 @@ Partial Public Class Form1
                         ' Both coordinates must be positive, with latitude below 90 and longitude
                         ' below 180. Lines outside that range are skipped silently.
                         If UBound(tfield) >= 1 AndAlso Val(tfield(0)) > 0 AndAlso Val(tfield(1)) > 0 AndAlso Val(tfield(0)) < 90 And Val(tfield(1)) < 180 Then
-                            ' Each accepted line is appended to LastStandort, and a line found
-                            ' anywhere in that text is skipped. This drops exact duplicates.
-                            If Not LastStandort.Contains(strStation) Then
+                            ' Each accepted line is appended to LastStandort between line feeds,
+                            ' and a line found whole in that text is skipped. This drops exact
+                            ' duplicates.
+                            If Not LastStandort.Contains(vbLf & strStation & vbLf) Then
                                 StC = StC + 1
                                 If StC > UBound(Standorte) Then
                                     StC = UBound(Standorte)
@@ -114,7 +116,7 @@ Partial Public Class Form1
                                     Standorte(StC) = New StandortClass
                                     Standorte(StC).Lat = Val(tfield(0))
                                     Standorte(StC).Lon = Val(tfield(1))
-                                    LastStandort = LastStandort & strStation
+                                    LastStandort = LastStandort & vbLf & strStation & vbLf
                                     If UBound(tfield) > 1 Then Standorte(StC).Comment = tfield(2)
                                 End If
                             End If
@@ -185,8 +187,9 @@ Partial Public Class Form1
                         Dim tfield() As String = strStation.Split(";".ToCharArray)
                         If UBound(tfield) = 8 Then
                             ' The counter is raised before writing, so it always holds the index
-                            ' of the last filled slot. When the array is full, it is clamped to
-                            ' UBound and the rest of the file is ignored.
+                            ' of the last filled slot; a line that fails to parse gives its slot
+                            ' back. When the array is full, it is clamped to UBound and the rest of
+                            ' the file is ignored.
                             KC = KC + 1
                             If KC > UBound(KnownCells) Then
                                 KC = UBound(KnownCells)
@@ -237,6 +240,7 @@ Partial Public Class Form1
                             End If
                         End If
                     Catch ex As Exception
+                        KnownCells(KC) = Nothing : KC = KC - 1
                         StatusLabel2.Text = "LKC3.0:" & ex.Message
                         StatusLabel2.BackColor = Color.Red
                     End Try
@@ -257,6 +261,7 @@ Partial Public Class Form1
                             KnownCells(KC).Name = strStation.Substring(14)
                         End If
                     Catch ex As Exception
+                        KnownCells(KC) = Nothing : KC = KC - 1
                         StatusLabel2.Text = "LKC2.0:" & ex.Message
                         StatusLabel2.BackColor = Color.Red
                     End Try

@@ -85,9 +85,11 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' SerialPort raises this on a worker thread, not the UI thread.
+    ''' SerialPort raises this on a worker thread, not the UI thread; it is handed on to the UI
+    ''' thread, where the status bar and DoEvents belong.
     ''' </summary>
     Private Sub GPSDataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortGPS.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf GPSDataReceived), sender, e) : Exit Sub
         If Not serialPortGPS.IsOpen Then Exit Sub
 
         Try

@@ -227,10 +227,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs for every DataReceived event on port 1. State is kept in Com1Data and Com1Last across
+    ''' Runs for every DataReceived event on port 1, on the UI thread: an event raised on the
+    ''' port's worker thread is handed on to it. State is kept in Com1Data and Com1Last across
     ''' calls, because one report can arrive over several events.
     ''' </summary>
     Private Sub Com1DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom1.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com1DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             ' Any incoming data resets this port's countdown to ComDefaultTimeout.
@@ -276,14 +278,14 @@ Partial Public Class Form1
                         Exit Sub
                     End If
                 End If
-                ' For ^SMONC the lines are appended to Com1Data without first putting the ^SMONC:
-                ' line itself in the buffer.
+                ' For ^SMONC the ^SMONC: line starts Com1Data and the lines after it are appended.
                 If ComData.StartsWith("^SMONC:") Then
+                    Com1Data = ComData
                     Do While serialPortCom1.BytesToRead > 0
                         Com1Data += serialPortCom1.ReadLine
                     Loop
                     ' With the default NewLine of LF, ReadLine keeps each line's trailing CR. So
-                    ' this test passes as soon as one line has been appended.
+                    ' this test passes on the ^SMONC: line itself, which holds the whole report.
                     If (Com1Data.Contains(vbCr) Or Com1Data.Contains(vbLf)) Then
                         ProcNCells(Com1Data)
                         Com1Data = ""
@@ -323,7 +325,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom1.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 1)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 1)
                         Com1Last = ""
                     End If
 
@@ -374,6 +376,7 @@ Partial Public Class Form1
     ''' all of them.
     ''' </summary>
     Private Sub Com2DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom2.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com2DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com2Timeout = ComDefaultTimeout
@@ -406,6 +409,7 @@ Partial Public Class Form1
                     End If
                 End If
                 If ComData.StartsWith("^SMONC:") Then
+                    Com2Data = ComData
                     Do While serialPortCom2.BytesToRead > 0
                         Com2Data += serialPortCom2.ReadLine
                     Loop
@@ -438,7 +442,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom2.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 2)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 2)
                         Com2Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom2.BytesToRead > 0 AndAlso Com2Last.Length > 2 Then
@@ -481,6 +485,7 @@ Partial Public Class Form1
     ''' Same logic as Com1DataReceived, for port 3, with the error prefix "DR3:".
     ''' </summary>
     Private Sub Com3DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom3.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com3DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com3Timeout = ComDefaultTimeout
@@ -513,6 +518,7 @@ Partial Public Class Form1
                     End If
                 End If
                 If ComData.StartsWith("^SMONC:") Then
+                    Com3Data = ComData
                     Do While serialPortCom3.BytesToRead > 0
                         Com3Data += serialPortCom3.ReadLine
                     Loop
@@ -545,7 +551,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom3.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 3)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 3)
                         Com3Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom3.BytesToRead > 0 AndAlso Com3Last.Length > 2 Then
@@ -586,6 +592,7 @@ Partial Public Class Form1
     ''' Same logic as Com1DataReceived, for port 4, with the error prefix "DR4:".
     ''' </summary>
     Private Sub Com4DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom4.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com4DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com4Timeout = ComDefaultTimeout
@@ -619,6 +626,7 @@ Partial Public Class Form1
                 End If
 
                 If ComData.StartsWith("^SMONC:") Then
+                    Com4Data = ComData
                     Do While serialPortCom4.BytesToRead > 0
                         Com4Data += serialPortCom4.ReadLine
                     Loop
@@ -651,7 +659,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom4.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 4)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 4)
                         Com4Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom4.BytesToRead > 0 AndAlso Com4Last.Length > 2 Then
@@ -691,6 +699,7 @@ Partial Public Class Form1
     ''' Same logic as Com1DataReceived, for port 5, with the error prefix "DR5:".
     ''' </summary>
     Private Sub Com5DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom5.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com5DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com5Timeout = ComDefaultTimeout
@@ -724,6 +733,7 @@ Partial Public Class Form1
                 End If
 
                 If ComData.StartsWith("^SMONC:") Then
+                    Com5Data = ComData
                     Do While serialPortCom5.BytesToRead > 0
                         Com5Data += serialPortCom5.ReadLine
                     Loop
@@ -756,7 +766,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom5.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 5)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 5)
                         Com5Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom5.BytesToRead > 0 AndAlso Com5Last.Length > 2 Then
@@ -796,6 +806,7 @@ Partial Public Class Form1
     ''' Same logic as Com1DataReceived, for port 6, with the error prefix "DR6:".
     ''' </summary>
     Private Sub Com6DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom6.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com6DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com6Timeout = ComDefaultTimeout
@@ -829,6 +840,7 @@ Partial Public Class Form1
                 End If
 
                 If ComData.StartsWith("^SMONC:") Then
+                    Com6Data = ComData
                     Do While serialPortCom6.BytesToRead > 0
                         Com6Data += serialPortCom6.ReadLine
                     Loop
@@ -861,7 +873,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom6.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 6)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 6)
                         Com6Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom6.BytesToRead > 0 AndAlso Com6Last.Length > 2 Then
@@ -901,6 +913,7 @@ Partial Public Class Form1
     ''' Same logic as Com1DataReceived, for port 7, with the error prefix "DR7:".
     ''' </summary>
     Private Sub Com7DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom7.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com7DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com7Timeout = ComDefaultTimeout
@@ -934,6 +947,7 @@ Partial Public Class Form1
                 End If
 
                 If ComData.StartsWith("^SMONC:") Then
+                    Com7Data = ComData
                     Do While serialPortCom7.BytesToRead > 0
                         Com7Data += serialPortCom7.ReadLine
                     Loop
@@ -966,7 +980,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom7.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 7)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 7)
                         Com7Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom7.BytesToRead > 0 AndAlso Com7Last.Length > 2 Then
@@ -1006,6 +1020,7 @@ Partial Public Class Form1
     ''' Same logic as Com1DataReceived, for port 8, with the error prefix "DR8:".
     ''' </summary>
     Private Sub Com8DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPortCom8.DataReceived
+        If InvokeRequired Then BeginInvoke(New IO.Ports.SerialDataReceivedEventHandler(AddressOf Com8DataReceived), sender, e) : Exit Sub
         Dim ComData As String
         Try
             Com8Timeout = ComDefaultTimeout
@@ -1039,6 +1054,7 @@ Partial Public Class Form1
                 End If
 
                 If ComData.StartsWith("^SMONC:") Then
+                    Com8Data = ComData
                     Do While serialPortCom8.BytesToRead > 0
                         Com8Data += serialPortCom8.ReadLine
                     Loop
@@ -1071,7 +1087,7 @@ Partial Public Class Form1
                         ComResponse = serialPortCom8.ReadLine
                         ComResponse = Replace(ComResponse.Trim, vbCr, "")
                         ComResponse = Replace(ComResponse, vbLf, "")
-                        ProcComData(ComData.Trim, ComResponse.Trim, 8)
+                        ProcComData(ComData.Trim, Trim(ComResponse), 8)
                         Com8Last = ""
                     End If
                 ElseIf Not ComData.StartsWith("+") And serialPortCom8.BytesToRead > 0 AndAlso Com8Last.Length > 2 Then

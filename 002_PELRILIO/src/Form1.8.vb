@@ -61,8 +61,13 @@ Partial Public Class Form1
                     tmrCom2.Interval = 311
                     s = CStr(Com2ToSend(1))
                     If s.StartsWith("AT") Then
-                        serialPortCom2.Write(s & vbCrLf)
-                        Com2Last = s
+                        Try
+                            serialPortCom2.Write(s & vbCrLf)
+                            Com2Last = s
+                        Catch ex As Exception
+                            StatusLabel2.Text = "TC2:" & ex.Message
+                            StatusLabel2.BackColor = Color.Red
+                        End Try
                     End If
                     Com2ToSend.Remove(1)
                 Else
@@ -338,9 +343,9 @@ IDLE_TC2:
             End If
 
             ' hc is reused here as the loop counter, so the change flags from CheckLogging are
-            ' gone after this loop. Index 1 holds the newest entry, so this lists older cells
-            ' first and ends with the current one, and the entry at index Count is not listed.
-            For hc = Com2History.Count - 1 To 1 Step -1
+            ' gone after this loop. Index 1 holds the newest entry, the current cell, so this lists
+            ' the earlier cells from the oldest at index Count on.
+            For hc = Com2History.Count To 2 Step -1
                 Dim wert2 As GSMMeasClass
                 wert2 = Com2History(hc)
                 lblCellInfo2.Text &= vbCrLf & wert2.CID.ToString("00000") & ":" & wert2.LAC.ToString

@@ -66,8 +66,13 @@ Partial Public Class Form1
                 ' removed below. Com3Last keeps the last queued command written; the poll write
                 ' clears it to "".
                 If Com3Cmd.StartsWith("AT") Then
-                    serialPortCom3.Write(Com3Cmd & Chr(13) & Chr(10))
-                    Com3Last = Com3Cmd
+                    Try
+                        serialPortCom3.Write(Com3Cmd & Chr(13) & Chr(10))
+                        Com3Last = Com3Cmd
+                    Catch e1 As Exception
+                        StatusLabel2.Text = "TC3:" & e1.Message
+                        StatusLabel2.BackColor = Color.Red
+                    End Try
                 End If
 
                 Com3ToSend.Remove(1)
@@ -381,10 +386,10 @@ Partial Public Class Form1
         End If
         Dim yy As Integer
         ' V1.2.0.1 correct ordering of CIDs in History
-        For yy = Com3History.Count - 1 To 1 Step -1
+        For yy = Com3History.Count To 2 Step -1
             ' lblCellInfo3.Text was set fresh by the lookup above, so the list does not build up
-            ' across ticks. Counting down from the newest end at index 1 appends older cells first
-            ' and the newest last, each as CID:LAC. With one entry or none, nothing is appended.
+            ' across ticks. Counting down to index 2 appends the earlier cells, oldest first, each as
+            ' CID:LAC; index 1 is the current cell. With one entry or none, nothing is appended.
             lblCellInfo3.Text = lblCellInfo3.Text & vbCrLf & CType(Com3History(yy), GSMMeasClass).CID.ToString("00000") & ":" & CType(Com3History(yy), GSMMeasClass).LAC.ToString
         Next
 
@@ -439,8 +444,13 @@ Partial Public Class Form1
 
                 Com3Cmd = Com4ToSend.Item(1).ToString
                 If Com3Cmd.StartsWith("AT") Then
-                    serialPortCom4.Write(Com3Cmd & Chr(13) & Chr(10))
-                    Com4Last = Com3Cmd
+                    Try
+                        serialPortCom4.Write(Com3Cmd & Chr(13) & Chr(10))
+                        Com4Last = Com3Cmd
+                    Catch e1 As Exception
+                        StatusLabel2.Text = "TC4:" & e1.Message
+                        StatusLabel2.BackColor = Color.Red
+                    End Try
                 End If
 
                 Com4ToSend.Remove(1)
@@ -700,8 +710,8 @@ Partial Public Class Form1
         End If
         Dim yy As Integer
         ' V1.2.0.1 correct ordering of CIDs in History
-        For yy = Com4History.Count - 1 To 1 Step -1
-            ' Same order as for port 3: older cells first, the newest last.
+        For yy = Com4History.Count To 2 Step -1
+            ' Same order as for port 3: the earlier cells, oldest first.
             lblCellInfo4.Text = lblCellInfo4.Text & vbCrLf & CType(Com4History(yy), GSMMeasClass).CID.ToString("00000") & ":" & CType(Com4History(yy), GSMMeasClass).LAC.ToString
         Next
     End Sub

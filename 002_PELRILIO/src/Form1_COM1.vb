@@ -39,8 +39,14 @@ Partial Public Class Form1
                     tmrCom1.Interval = 300
                     Dim s As String = Com1ToSend.Item(1).ToString
                     If s.StartsWith("AT") Then
-                        serialPortCom1.Write(s & vbCrLf)
-                        Com1Last = s
+                        Try
+                            serialPortCom1.Write(s & vbCrLf)
+                            Com1Last = s
+                        Catch ex As Exception
+                            ' A failed write is shown like the poll's, and the entry is still removed.
+                            Me.StatusLabel2.Text = "TC1:" & ex.Message
+                            Me.StatusLabel2.BackColor = Color.Red
+                        End Try
                     End If
                     ' Removed even when not written, so entries not starting with "AT" are
                     ' dropped.
@@ -298,8 +304,9 @@ Partial Public Class Form1
                 LabelSize(cIdx)
             End If
         End If
-        ' The lines run from older to newest. The oldest entry, at index Count, is never shown.
-        For I As Integer = Com1History.Count - 1 To 1 Step -1
+        ' The earlier cells run from the oldest, at index Count, to the one before the current cell
+        ' at index 1.
+        For I As Integer = Com1History.Count To 2 Step -1
             Dim kl1 As GSMMeasClass = Com1History.Item(I)
             lblCellInfo1.Text &= vbNewLine & kl1.CID.ToString("00000") & ":" & kl1.LAC.ToString
         Next

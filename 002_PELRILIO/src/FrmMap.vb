@@ -92,7 +92,9 @@ Public Class FrmMap
                     If Pic(X, Y) IsNot Nothing Then
                         ' Draws straight onto the control so tiles appear as they arrive; the next
                         ' Paint redraws all of Pic.
-                        PictureBox1.CreateGraphics.DrawImage(Pic(X, Y), X * 256, Y * 256)
+                        Using G As Graphics = PictureBox1.CreateGraphics
+                            G.DrawImage(Pic(X, Y), X * 256, Y * 256)
+                        End Using
                     End If
                 Next
             Next
@@ -580,10 +582,11 @@ Public Class FrmMap
     End Sub
 
     ''' <summary>
-    ''' Any data is accepted, since the drop reads DragDropID rather than the data.
+    ''' Only a cell label of this window is accepted; the drop then reads DragDropID rather than
+    ''' the data.
     ''' </summary>
     Private Sub PictureBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBox1.DragEnter
-        e.Effect = DragDropEffects.All
+        If e.Data.GetDataPresent(GetType(Label)) Then e.Effect = DragDropEffects.All
     End Sub
 
     Private Sub PictureBox1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBox1.DragOver
@@ -943,16 +946,16 @@ Public Class FrmMap
         Bild = New Bitmap(256, 256)
 
         Try
-            ' Image.FromFile keeps the file open while the bitmap lives, so a tile on screen
-            ' cannot be deleted.
-            Bild = Bitmap.FromFile(imageFileName)
+            ' The tile is read into memory, so its cache file stays free to be deleted
+            ' (Ctrl+Shift+D) while the bitmap lives.
+            Bild = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(imageFileName)))
         Catch ex As Exception
             Try
                 Dim webClient As New CGWebClient()
                 ' Waits up to 3 s per tile with the form frozen.
                 webClient.Timeout = 3000
                 webClient.DownloadFile(url, imageFileName)
-                Bild = Bitmap.FromFile(imageFileName)
+                Bild = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(imageFileName)))
             Catch ex2 As Exception
                 Bild = My.Resources.LoadError
             End Try
@@ -1180,8 +1183,8 @@ Public Class FrmMap
                 lblLastChange.Text = CC.ToString + "/" + Anzahl.ToString
                 lblLastChange.Refresh()
                 Dim quad1 As String = TileToQuadKey(X1, Y1, Zoom)
-                ' Pic(1,1) only serves to trigger caching; the next SetTiles replaces it.
-                Pic(1, 1) = GetImage(quad1, MapTypeStr)
+                ' Only caches the tile; the grid on screen keeps its own.
+                GetImage(quad1, MapTypeStr)
 
             Next
         Next

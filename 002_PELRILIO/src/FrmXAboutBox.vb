@@ -32,9 +32,10 @@ Public NotInheritable Class FrmXAboutBox
                 ' The first line is the version. On an empty file ReadLine returns Nothing,
                 ' Contains throws, and the catch leaves the labels as set above.
                 line = file.ReadLine
-                ' Without a dot in the first line, the link label keeps its designer text.
+                ' Without a dot in the first line, the link label keeps its designer text. The
+                ' version is compared by its numbers, so 1.10 is newer than 1.9.
                 If line.Contains(".") Then
-                    If line > My.Application.Info.Version.ToString Then
+                    If New Version(line.Trim) > My.Application.Info.Version Then
                         Me.LabelLatestVersion.Text = "Latest Version: " & line
                     Else
                         Me.LabelLatestVersion.Text = "Latest Version: " & My.Application.Info.Version.ToString
@@ -48,6 +49,8 @@ Public NotInheritable Class FrmXAboutBox
                 End While
                 file.Close() : file.Dispose()
             Catch ex As Exception
+            Finally
+                If file IsNot Nothing Then file.Dispose()
             End Try
         End If
     End Sub

@@ -52,7 +52,7 @@ Public Class GKclass
                  (5 + 3 * b_quer * b_quer + 6 * t2 - 6 * t2 * b_quer * b_quer) / 24
         I_Fnew = I_Fnew * (180.0 / Math.PI)  ' in grad
         z = I_nue - I_nue * I_nue * I_nue * (1 + 2 * b_quer * b_quer + t2) / 6 + _
-            I_nue * I_nue * I_nue * I_nue * I_nue * (1 + 28 * b_quer * b_quer + 24 * b_quer * b_quer * b_quer * b_quer) / 120
+            I_nue * I_nue * I_nue * I_nue * I_nue * (5 + 28 * b_quer * b_quer + 24 * b_quer * b_quer * b_quer * b_quer) / 120
         ' Longitude is the offset plus the strip centre m * 3 degrees, for example m = 4 gives 12
         ' degrees.
         I_Lnew = z * (180.0 / Math.PI) / N + m * 3 ' in grad

@@ -154,5 +154,9 @@ Public Class DeviceTests
         F.ConnectToolStripMenuItem1.PerformClick()
         Assert.Equal("Disconnect", F.btnConnectCom3.Text)
         Assert.True(RunUntil(Function() F.lblOper3.Text = "26201"))
+        ' The phone is gone: a queued command that cannot be written is shown, not thrown.
+        StopDevices()
+        F.Com3ToSend.Add("AT+CBC")
+        Assert.True(RunUntil(Function() F.StatusLabel2.Text.StartsWith("TC3:")), F.StatusLabel2.Text)
     End Sub
 End Class

@@ -48,6 +48,8 @@ Public Class MapRulesTests
         Handle(dialog, "Label1_Click")
         Assert.Equal(50.1009F, FrmMap.DragDropCell.CoordN)
         dialog.Close()
+        ' The distance of a spot to itself is 0 where rounding takes the cosine past 1.
+        Assert.Equal(0.0F, GISClass.Entfernung(47.21F, 8.5F, 47.21F, 8.5F))
         ' Nothing within 120 m but the cell at the very spot: no suggestion.
         FrmMap.DragDropCell.CoordN = 50.0975F
         dialog = PELRILIO.My.MyProject.Forms.FrmNewCell

@@ -42,8 +42,8 @@ Public Class MorePhonesTests
         Assert.True(RunUntil(Function() F.lblLAC5.Text = "00005" AndAlso F.lblLAC6.Text = "00006" AndAlso F.lblLAC7.Text = "00007" AndAlso F.lblLAC8.Text = "00008"))
         Assert.Equal("04103", F.lblCID1_7.Text & F.lblCID2_7.Text & F.lblCID3_7.Text & F.lblCID4_7.Text & F.lblCID5_7.Text)
         Assert.Equal(Tuple.Create("26207", "UNKNOWN CELL"), Tuple.Create(F.lblOper7.Text, F.lblCellInfo7.Text))
-        ' The next cells of phones 7 and 8 go to the history and to the carrier's log (each timer in its own time).
-        Assert.True(RunUntil(Function() F.lblCellInfo8.Text.EndsWith(vbNewLine & "08200:8") AndAlso F.lblCellInfo7.Text.EndsWith(vbNewLine & "08199:7")), F.lblCellInfo8.Text & F.lblCellInfo7.Text)
+        ' After the next cells of phones 7 and 8 the history lists the earlier ones, and the carrier's log both (each timer in its own time).
+        Assert.True(RunUntil(Function() F.lblCellInfo8.Text.EndsWith(vbNewLine & "04104:8") AndAlso F.lblCellInfo7.Text.EndsWith(vbNewLine & "04103:7")), F.lblCellInfo8.Text & F.lblCellInfo7.Text)
         Dim log7 As String = File.ReadAllText(Path.Combine(Work, "26207_" & Now.ToString("yyyyMMdd") & ".log"))
         Assert.Contains(vbTab & "4103" & vbTab & "7" & vbTab & "0" & vbTab & "262" & vbTab & "07" & vbTab, log7)
         Assert.Contains(vbTab & "8199" & vbTab & "7" & vbTab, log7)

@@ -66,6 +66,8 @@ Public Class NeighbourRulesTests
     <Fact>
     Public Sub SevenBitTextAndGaussKruegerPosition()
         Assert.Equal("hellohello", SMS.Decoder.SMSBase.Decode7Bit("E8329BFD4697D9EC37", 10))
+        ' The GSM alphabet and its extension table, not the character codes.
+        Assert.Equal("1$_€ä@[", SMS.Decoder.SMSBase.Decode7Bit("31416453DE03363C", 9))
         ' On the central meridian of strip 3 the longitude is 9 degrees; the datum shift is small.
         Dim lat, lon, wgsLon, wgsLat As Double
         GKclass.gauss_krueger_nach_geographisch(5540000, 3500000, lat, lon)

@@ -69,6 +69,18 @@ Public Class NeighbourTests
     End Sub
 
     <Fact>
+    Public Sub SmoncReportReadOnItsOwnGivesNeighbours()
+        ' A modem line of its own (not right after a command's echo) on a bare pseudo-terminal.
+        Dim modem As String = Write(Work, "modem.py", "import os, sys, time, tty", "c, d = os.openpty()", "tty.setraw(d)",
+                                    "os.symlink(os.ttyname(d), sys.argv[1])", "time.sleep(2)", "os.write(c, open(sys.argv[2], 'rb').read())", "time.sleep(60)")
+        Choose(F.cmbCom1, StartDevice(modem, Path.Combine(Work, "modem"), Write(Work, "smonc.txt",
+            "^SMONC: 262,02,0100,0203,32,60,30,20,20" & String.Concat(Enumerable.Repeat(",000,00,0000,0000,00,0,0,-,-", 6)) & vbCr)))
+        Form1.NFilterNum = ""
+        F.btnConnectCom1.PerformClick()
+        Assert.True(RunUntil(Function() NCells().Any(Function(c) c.CID = 515 AndAlso c.LAC = 256)))
+    End Sub
+
+    <Fact>
     Public Sub CellBroadcastLocatesTheCellAndSaveClfWritesIt()
         Settings.SaveCLFDir = Path.Combine(Work, "saved")
         Choose(F.cmbCom1, Phone(1, "vendor SIEMENS", "model MC35i", "version 1", "operator 26202", "cell 0 04D2 3039 20 1 347521 554203",

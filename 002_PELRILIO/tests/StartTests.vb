@@ -27,8 +27,8 @@ Public Class StartTests
     <Fact>
     Public Sub StartLoadsCellsRncsAndSites()
         Dim f As Form1 = StartWithFiles()
-        ' Four good lines; the one with a bad number was counted before it failed.
-        Assert.Equal("5 cells loaded", f.StatusLabel1.Text)
+        ' Four good lines; the one with a bad number is not counted.
+        Assert.Equal("4 cells loaded", f.StatusLabel1.Text)
         Assert.Equal("Hill Site", CLFClassVal.CellName(12342, 1234, 26202, f.KnownCells))
         Dim hex As CLFClassVal = CLFClassVal.GetKnownCell(12345, 1234, 26202, f.KnownCells)
         Assert.Equal(Tuple.Create(16, -1.5F, -2.5F), Tuple.Create(hex.RNC, hex.CoordN, hex.CoordE))

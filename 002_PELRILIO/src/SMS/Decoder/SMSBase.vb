@@ -3,6 +3,9 @@ Imports System.Text
 
 Namespace SMS.Decoder
     Public MustInherit Class SMSBase
+        Private Const GSMAlphabet As String = "@£$¥èéùìòÇ" & vbLf & "Øø" & vbCr & "ÅåΔ_ΦΓΛΩΠΨΣΘΞ" & ChrW(27) & "ÆæßÉ !""#¤%&'()*+,-./0123456789:;<=>?¡ABCDEFGHIJKLMNOPQRSTUVWXYZÄÖÑÜ§¿abcdefghijklmnopqrstuvwxyzäöñüà"
+        ' Pairs of the basic character after the escape code and the extension character it gives.
+        Private Const GSMExtension As String = "Λ^({)}/\<[=~>]¡|e€" & vbLf & vbFormFeed
 
         Public Overloads Shared Function InvertHexString(ByVal HexString As String) As String
             Dim i As Integer
@@ -50,9 +53,13 @@ Namespace SMS.Decoder
                 ' After the reversal, septet i ends i*7 bits from the right end. A charCount*7
                 ' above the bit length makes Substring throw.
                 char7 = BinaryToInt(strBit.Substring(strBit.Length - i * 7, 7))
-                ' Code 0 is '@' in the GSM default alphabet.
-                If char7 = 0 Then char7 = 64
-                strGSMbit = strGSMbit & ChrW(char7)
+                ' Each code is looked up in the GSM default alphabet, e.g. 0 is '@' and 2 is '$'.
+                strGSMbit = strGSMbit & GSMAlphabet(char7)
+            Next
+            ' The escape code (27) and the code after it stand for a character of the extension
+            ' table, e.g. 27 and 101 ('e') for the euro sign.
+            For i = 0 To GSMExtension.Length - 2 Step 2
+                strGSMbit = strGSMbit.Replace(ChrW(27) & GSMExtension(i), GSMExtension(i + 1))
             Next
             Return strGSMbit
         End Function
