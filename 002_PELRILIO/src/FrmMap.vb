@@ -521,7 +521,7 @@ Public Class FrmMap
                 e.Graphics.DrawEllipse(Pens.Gray, GetXYfromLatLong(Cell.Lat, Cell.Lon).X - (LcPunktRadius \ 2), GetXYfromLatLong(Cell.Lat, Cell.Lon).Y - (LcPunktRadius \ 2), LcPunktRadius, LcPunktRadius)
             End If
             If Cell.SigQual = 0 Then
-                br = New SolidBrush(CLFClass.CarrierColor(Cell.Carrier))
+                br.Dispose() : br = New SolidBrush(CLFClass.CarrierColor(Cell.Carrier))
                 e.Graphics.FillEllipse(br, GetXYfromLatLong(Cell.Lat, Cell.Lon).X - (LcPunktRadius \ 4), GetXYfromLatLong(Cell.Lat, Cell.Lon).Y - (LcPunktRadius \ 4), LcPunktRadius \ 2, LcPunktRadius \ 2)
             End If
             If Cell.SigQual = -2 Then
@@ -532,7 +532,7 @@ Public Class FrmMap
                 Dim PointX As Integer = GetXYfromLatLong(Cell.Lat, Cell.Lon).X
                 Dim PointY As Integer = GetXYfromLatLong(Cell.Lat, Cell.Lon).Y
 
-                br = New SolidBrush(Color.WhiteSmoke)
+                br.Dispose() : br = New SolidBrush(Color.WhiteSmoke)
                 e.Graphics.FillEllipse(br, GetXYfromLatLong(Cell.Lat, Cell.Lon).X - (LcPunktRadius \ 2), GetXYfromLatLong(Cell.Lat, Cell.Lon).Y - (LcPunktRadius \ 2), LcPunktRadius, LcPunktRadius)
                 e.Graphics.DrawEllipse(Pens.Black, GetXYfromLatLong(Cell.Lat, Cell.Lon).X - (LcPunktRadius \ 2), GetXYfromLatLong(Cell.Lat, Cell.Lon).Y - (LcPunktRadius \ 2), LcPunktRadius, LcPunktRadius)
 
@@ -543,7 +543,7 @@ Public Class FrmMap
                 For y = 1 To UBound(CellsDone)
                     If ((Cell.Carrier = CellsDone(y).Carrier) And (Cell.CID = CellsDone(y).CID) And (Cell.LAC = CellsDone(y).LAC)) Then col = CellColorsB(y)
                 Next
-                br = New SolidBrush(col)
+                br.Dispose() : br = New SolidBrush(col)
                 e.Graphics.FillEllipse(br, GetXYfromLatLong(Cell.Lat, Cell.Lon).X - (LcPunktRadius \ 4), GetXYfromLatLong(Cell.Lat, Cell.Lon).Y - (LcPunktRadius \ 4), LcPunktRadius \ 2, LcPunktRadius \ 2)
 
                 Dim MapFont As New Font("Arial", 14, FontStyle.Bold, GraphicsUnit.Pixel)
@@ -566,10 +566,12 @@ Public Class FrmMap
                     sz.Width = -MapFontSize.Width - 7
                 End If
                 ' Black text one pixel right and up, with red on top, forms a shadow.
-                e.Graphics.DrawString(Cell.CID.ToString + ":" + Cell.LAC.ToString, MapFont, New SolidBrush(Color.Black), PointX + sz.Width + 1, PointY + sz.Height - 1)
-                e.Graphics.DrawString(Cell.CID.ToString + ":" + Cell.LAC.ToString, MapFont, New SolidBrush(Color.Red), PointX + sz.Width, PointY + sz.Height)
+                e.Graphics.DrawString(Cell.CID.ToString + ":" + Cell.LAC.ToString, MapFont, Brushes.Black, PointX + sz.Width + 1, PointY + sz.Height - 1)
+                e.Graphics.DrawString(Cell.CID.ToString + ":" + Cell.LAC.ToString, MapFont, Brushes.Red, PointX + sz.Width, PointY + sz.Height)
+                MapFont.Dispose()
 
             End If
+            br.Dispose()
 
         Next
         ' Drawn last so the GPS position sits above all markers.
