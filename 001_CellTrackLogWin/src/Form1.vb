@@ -76,8 +76,8 @@ Public Class Form1
             .DefaultExt = "*.log"
             .Filter = "CellTrack (*.log)|*.log|PyNetMony (*.txt)|*.txt|All Files (*.*)|*.*"
 
-            Dim startCount As DialogResult = Datei.ShowDialog()
-            If startCount = DialogResult.Cancel Then
+            Dim response As DialogResult = Datei.ShowDialog()
+            If response = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -115,8 +115,8 @@ Public Class Form1
             .DefaultExt = "*.log"
             .Filter = "Cell LOg (*.clf)|*.clf|All Files (*.*)|*.*"
 
-            Dim startCount As DialogResult = Datei.ShowDialog()
-            If startCount = DialogResult.Cancel Then
+            Dim response As DialogResult = Datei.ShowDialog()
+            If response = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -263,9 +263,9 @@ Public Class Form1
                     ' A line with a tab at index 8 and no "/" in its first 8 characters is cut to its
                     ' first half when it has more than 17 fields and an even length.
                     If strl.Substring(8, 1) = vbTab AndAlso strl.Substring(0, 8).Contains("/") = False Then
-                        Dim FieldCount As String() = strl.Split(vbTab)
+                        Dim Fields As String() = strl.Split(vbTab)
                         ' Len / 2 equals Len \ 2 only for an even length.
-                        If UBound(FieldCount) > 16 And Len(strl) / 2 = Len(strl) \ 2 Then
+                        If UBound(Fields) > 16 And Len(strl) / 2 = Len(strl) \ 2 Then
                             strl = strl.Substring(0, Len(strl) \ 2)
                         End If
                         '16 10 87 1 2602 12 73 4256 48 10
