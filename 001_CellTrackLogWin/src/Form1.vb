@@ -10,7 +10,7 @@ Public Class Form1
     Public Shared MinCells As Integer
     Public Shared IconScale As Single
 
-    Private Sub Label1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblDateiNameIn.DragDrop
+    Private Sub lblDateiNameIn_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblDateiNameIn.DragDrop
         Dim a As Object
 
         'ondragdrop, check the drag item data / type
@@ -24,7 +24,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Label1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblDateiNameIn.DragEnter
+    Private Sub lblDateiNameIn_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblDateiNameIn.DragEnter
 
         'ondragenter, check the data type
 
@@ -298,7 +298,7 @@ Public Class Form1
                                 If IgnoreKnown = True Then
                                     ' Stepping back before the increment below lets the next reading
                                     ' overwrite a known cell.
-                                    If AktCell(i).CellPosN(AktCell(i).CID, AktCell(i).LAC, AktCell(i).Carrier, BekZellen) <> 0 Then i -= 1
+                                    If CTLClass1.CellPosN(AktCell(i).CID, AktCell(i).LAC, AktCell(i).Carrier, BekZellen) <> 0 Then i -= 1
                                 End If
 
                                 i += 1
@@ -440,7 +440,7 @@ Public Class Form1
                     ' Strictly greater: with MinCells 10 a cell needs 11 readings.
                     If Gesamt > MinCells Then
 
-                        Lc = AktCell(z).CellPosN(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)
+                        Lc = CTLClass1.CellPosN(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)
 
                         ' Known cells are left out when IgnoreKnown is set.
                         If Lc <> 0 And IgnoreKnown = True Then
@@ -455,13 +455,13 @@ Public Class Form1
                             lblLog.Refresh()
                             ' Name shows sectors/total and the share of sectors 1 to 3, e.g. 20,
                             ' 10 and 10 of 40 readings give "(3/40: 50/25/25%)".
-                            DateiKML.WriteLine("<Folder><name>" & AktCell(z).Cell.ToString & ":" & AktCell(z).LAC.ToString & "(" & Sect.ToString & "/" & Convert.ToString(Gesamt) & ": " & Convert.ToString(CInt(100 * AnzSect(1) / Gesamt)) & "/" & CInt(100 * AnzSect(2) / Gesamt).ToString & "/" & CInt(100 * AnzSect(3) / Gesamt).ToString & "%)" & IsKnown & Security.SecurityElement.Escape(AktCell(z).CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)) & "</name>")
+                            DateiKML.WriteLine("<Folder><name>" & AktCell(z).Cell.ToString & ":" & AktCell(z).LAC.ToString & "(" & Sect.ToString & "/" & Convert.ToString(Gesamt) & ": " & Convert.ToString(CInt(100 * AnzSect(1) / Gesamt)) & "/" & CInt(100 * AnzSect(2) / Gesamt).ToString & "/" & CInt(100 * AnzSect(3) / Gesamt).ToString & "%)" & IsKnown & Security.SecurityElement.Escape(CTLClass1.CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)) & "</name>")
                             AusgabeZellen += 1
 
                             If Lc <> 0 Then
 
-                                Dim lo As Single = AktCell(z).CellPosE(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)
-                                DateiKML.WriteLine("<Placemark><Style><IconStyle><color>FFFFFFFF</color><scale>1.5</scale><Icon><href>http://maps.google.com/mapfiles/kml/shapes/polygon.png</href></Icon></IconStyle></Style><name>" & Security.SecurityElement.Escape(AktCell(z).CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)) & "</name>")
+                                Dim lo As Single = CTLClass1.CellPosE(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)
+                                DateiKML.WriteLine("<Placemark><Style><IconStyle><color>FFFFFFFF</color><scale>1.5</scale><Icon><href>http://maps.google.com/mapfiles/kml/shapes/polygon.png</href></Icon></IconStyle></Style><name>" & Security.SecurityElement.Escape(CTLClass1.CellName(AktCell(z).CID, AktCell(z).LAC, AktCell(z).Carrier, BekZellen)) & "</name>")
                                 ' KML expects longitude first, then latitude.
                                 DateiKML.WriteLine("<Point><coordinates>" & lo.ToString(New CultureInfo("en-US")) & "," & Lc.ToString(New CultureInfo("en-US")) & "</coordinates></Point></Placemark>")
                                 gekannt += 1

@@ -106,9 +106,9 @@ Public Class Form1Tests
         Dim data As New DataObject(DataFormats.Text, "dropped.log")
         ' A real drag enters with no effect; the drop gets the one DragEnter set.
         Dim enter As New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
-        Raise("Label1_DragEnter", enter)
+        Raise("lblDateiNameIn_DragEnter", enter)
         Assert.Equal(DragDropEffects.Copy, enter.Effect)
-        Raise("Label1_DragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy Or DragDropEffects.Move, enter.Effect))
+        Raise("lblDateiNameIn_DragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy Or DragDropEffects.Move, enter.Effect))
         Assert.Equal("dropped.log", Ctl(Of Label)(Form, "lblDateiNameIn").Text)
     End Sub
 
