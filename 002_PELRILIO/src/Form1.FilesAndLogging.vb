@@ -24,9 +24,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub box1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles box1.Resize, box2.Resize, box3.Resize, box4.Resize, box5.Resize, box6.Resize, box7.Resize, box8.Resize
-        Dim tmpScreen As GroupBox = DirectCast(sender, System.Windows.Forms.GroupBox)
+        Dim Box As GroupBox = DirectCast(sender, System.Windows.Forms.GroupBox)
         ' Each box's Tag must hold a value that CInt can convert. It is passed to LabelSize.
-        LabelSize(CInt(tmpScreen.Tag))
+        LabelSize(CInt(Box.Tag))
     End Sub
     Private Sub DrawRSSI(ByVal PB1 As PictureBox, ByVal sInputString As String, ByVal Percentage As Single, Optional ByVal oFont As Font = Nothing)
         Dim Graph As Graphics = PB1.CreateGraphics

@@ -25,7 +25,7 @@ Public NotInheritable Class FrmXAboutBox
         ' The relative path is resolved against the current working directory, not the program
         ' folder.
         If My.Computer.FileSystem.FileExists("Update.txt") Then
-            Dim file As StreamReader
+            Dim file As StreamReader = Nothing
             Dim line As String
             Try
                 file = New StreamReader("Update.txt", System.Text.Encoding.UTF7)
